@@ -516,7 +516,7 @@ Public Class Ana
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs)
-        Dim j As Long = 0
+        Dim j As Integer = 0
         Dim z As String = ""
         For j = 0 To Me.Controls.Count - 1
             z += Me.Controls(j).Name & ".Text = " & Me.Controls(j).Text & vbNewLine

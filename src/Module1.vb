@@ -1250,6 +1250,11 @@ ATLA:
     Public Sub Main()
         Dim frm As Ana
         Dim say As Integer = 0
+        ' The handheld's regional settings: DateTr2en reads ToShortDateString as MM/dd/yy.
+        Dim kultur As Globalization.CultureInfo = CType(Globalization.CultureInfo.InvariantCulture.Clone(), Globalization.CultureInfo)
+        kultur.DateTimeFormat.ShortDatePattern = "MM/dd/yy"
+        kultur.DateTimeFormat.ShortTimePattern = "HH:mm"
+        Threading.Thread.CurrentThread.CurrentCulture = kultur
         DEMO = False
         frm = New Ana
         frm.ShowDialog()
@@ -1265,7 +1270,7 @@ ATLA:
             ' given to SQL_TABLO.
             SEKIL.MappingName = Tablo_adi 'Yapısı hazırlanacak tablonun adı bu alana yazılmalıdır.
         End Sub
-        Sub Kolon_Ekle(ByVal Baslik As String, ByVal Alan As String, ByVal Boy As Integer, ByVal Bos As String)
+        Sub Kolon_Ekle(ByVal Baslik As String, ByVal Alan As String, ByVal Boy As Integer, Optional ByVal Bos As String = "")
             Dim kolon As New DataGridTextBoxColumn
             kolon.HeaderText = Baslik  'Kolon başlığı
             ' Must match a column name of that table. Adding the same mapping twice raises an

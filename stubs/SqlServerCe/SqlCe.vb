@@ -1,0 +1,132 @@
+' Stand-in for System.Data.SqlServerCe, the SQL Server Compact engine of the handheld, which is
+' not served for Linux. Only the members the program calls, doing the work on SQLite through
+' Mono.Data.Sqlite. Date literals 'dd.MM.yy' and 'dd.MM.yy HH:mm' are rewritten to ISO text so
+' that [datetime] columns compare, sort and come back as DateTime.
+Imports System.Data
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports Mono.Data.Sqlite
+
+Namespace System.Data.SqlServerCe
+
+    Public Enum RepairOption
+        DeleteCorruptedRows = 0
+        RecoverCorruptedRows = 1
+    End Enum
+
+    Friend Module SqlCeMetin
+        ' The file is the quoted Data Source of the connection string; the other keys are ignored.
+        Function DosyaAdi(ByVal baglanti As String) As String
+            Dim m As Match = Regex.Match(baglanti, "Data Source\s*=\s*'([^']*)'", RegexOptions.IgnoreCase)
+            If Not m.Success Then m = Regex.Match(baglanti, "Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
+            Return m.Groups(1).Value.Trim()
+        End Function
+
+        Private ReadOnly Tarih As New Regex("'(\d{2})\.(\d{2})\.(\d{2})(?: (\d{2}):(\d{2}))?'")
+
+        Function Cevir(ByVal sql As String) As String
+            Return Tarih.Replace(sql, Function(m As Match)
+                                          Dim s As String = "'20" & m.Groups(3).Value & "-" & m.Groups(2).Value & "-" & m.Groups(1).Value
+                                          If m.Groups(4).Success Then s &= " " & m.Groups(4).Value & ":" & m.Groups(5).Value & ":00"
+                                          Return s & "'"
+                                      End Function)
+        End Function
+
+        Function Ac(ByVal dosya As String) As SqliteConnection
+            Return New SqliteConnection("Data Source=" & dosya & ";Version=3")
+        End Function
+    End Module
+
+    Public Class SqlCeConnection
+        Implements IDisposable
+        Private ReadOnly dosya As String
+        Friend Baglanti As SqliteConnection
+
+        Public Sub New(ByVal connectionString As String)
+            dosya = DosyaAdi(connectionString)
+        End Sub
+
+        Public Sub Open()
+            If Not File.Exists(dosya) Then Throw New SqliteException("The database file cannot be found. [ Data Source = " & dosya & " ]")
+            Baglanti = Ac(dosya)
+            Baglanti.Open()
+        End Sub
+
+        Public Sub Close()
+            If Baglanti IsNot Nothing Then Baglanti.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
+            If Baglanti IsNot Nothing Then Baglanti.Dispose()
+            Baglanti = Nothing
+        End Sub
+    End Class
+
+    Public Class SqlCeCommand
+        Implements IDisposable
+        Private ReadOnly komut As SqliteCommand
+        Public Property CommandTimeout As Integer
+
+        Public Sub New(ByVal sql As String, ByVal connection As SqlCeConnection)
+            komut = New SqliteCommand(Cevir(sql), connection.Baglanti)
+        End Sub
+
+        Public Function ExecuteNonQuery() As Integer
+            Return komut.ExecuteNonQuery()
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            komut.Dispose()
+        End Sub
+    End Class
+
+    Public Class SqlCeDataAdapter
+        Private ReadOnly sql As String
+        Private ReadOnly baglanti As SqlCeConnection
+
+        Public Sub New(ByVal sql As String, ByVal connection As SqlCeConnection)
+            Me.sql = Cevir(sql)
+            baglanti = connection
+        End Sub
+
+        Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
+            Using a As New SqliteDataAdapter(sql, baglanti.Baglanti)
+                Return a.Fill(dataSet, srcTable)
+            End Using
+        End Function
+    End Class
+
+    Public Class SqlCeEngine
+        Private ReadOnly dosya As String
+
+        Public Sub New(ByVal connectionString As String)
+            dosya = DosyaAdi(connectionString)
+        End Sub
+
+        Public Sub CreateDatabase()
+            If File.Exists(dosya) Then Throw New SqliteException("The database file already exists. [ " & dosya & " ]")
+            Using c As SqliteConnection = Ac(dosya)
+                c.Open()
+                Using k As New SqliteCommand("PRAGMA user_version = 1", c)
+                    k.ExecuteNonQuery()
+                End Using
+            End Using
+        End Sub
+
+        ' SQLite keeps no corrupted rows to recover: the file is checked and compacted.
+        Public Sub Repair(ByVal connectionString As String, ByVal options As RepairOption)
+            Using c As SqliteConnection = Ac(dosya)
+                c.Open()
+                Using k As New SqliteCommand("PRAGMA integrity_check", c)
+                    Dim r As String = Convert.ToString(k.ExecuteScalar())
+                    If r <> "ok" Then Throw New SqliteException(r)
+                End Using
+                Using k As New SqliteCommand("VACUUM", c)
+                    k.ExecuteNonQuery()
+                End Using
+            End Using
+        End Sub
+    End Class
+
+End Namespace
