@@ -1039,6 +1039,50 @@ ATLA:
     End Function
 
     ''' <summary>
+    ''' SQL_KOS for SQL that takes values: @p0, @p1 ... stand for Degerler in order.
+    ''' </summary>
+    Function SQL_KOSP(ByVal SQL As String, ByVal ParamArray Degerler() As Object) As Boolean
+        Dim DDC As New SqlCeConnection(B_SQL)
+        Dim Sonuc As Boolean = False
+        Try
+            DDC.Open()
+            Dim DDR As New SqlCeCommand(SQL, DDC)
+            For i As Integer = 0 To Degerler.Length - 1
+                DDR.Parameters.AddWithValue("@p" & i, Degerler(i))
+            Next
+            Sonuc = DDR.ExecuteNonQuery <> 0
+            DDR.Dispose()
+        Catch ex As Exception
+            MsgBox("SQL:" & ex.Message, 0, "Hata")
+        End Try
+        DDC.Close()
+        DDC.Dispose()
+        Return Sonuc
+    End Function
+
+    ''' <summary>
+    ''' SQL_TABLO for SQL that takes values: @p0, @p1 ... stand for Degerler in order.
+    ''' </summary>
+    Function SQL_TABLOP(ByVal SQ As String, ByVal TN As String, ByVal ParamArray Degerler() As Object) As DataTable
+        Dim Dset As New DataSet
+        Dim dcon As New SqlCeConnection(B_SQL)
+        SQL_TABLOP = New DataTable
+        Try
+            dcon.Open()
+            Dim komut As New SqlCeCommand(SQ, dcon)
+            For i As Integer = 0 To Degerler.Length - 1
+                komut.Parameters.AddWithValue("@p" & i, Degerler(i))
+            Next
+            Dim dreader As New SqlCeDataAdapter(komut)
+            dreader.Fill(Dset, TN)
+            SQL_TABLOP = Dset.Tables(TN)
+        Catch ex As Exception
+            MsgBox("SQL:" & ex.Message, 0, "Hata")
+        End Try
+        dcon.Close()
+    End Function
+
+    ''' <summary>
     ''' Quiet variant. Open is outside the Try, so a connection failure is raised to the caller
     ''' instead of returning False.
     ''' </summary>

@@ -65,33 +65,53 @@ Namespace System.Data.SqlServerCe
 
     Public Class SqlCeCommand
         Implements IDisposable
-        Private ReadOnly komut As SqliteCommand
+        Friend ReadOnly Sorgu As SqliteCommand
         Public Property CommandTimeout As Integer
 
         Public Sub New(ByVal sql As String, ByVal connection As SqlCeConnection)
-            komut = New SqliteCommand(Cevir(sql), connection.Baglanti)
+            Sorgu = New SqliteCommand(Cevir(sql), connection.Baglanti)
         End Sub
 
+        Public ReadOnly Property Parameters As SqlCeParameterCollection
+            Get
+                Return New SqlCeParameterCollection(Sorgu.Parameters)
+            End Get
+        End Property
+
         Public Function ExecuteNonQuery() As Integer
-            Return komut.ExecuteNonQuery()
+            Return Sorgu.ExecuteNonQuery()
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            komut.Dispose()
+            Sorgu.Dispose()
+        End Sub
+    End Class
+
+    Public Class SqlCeParameterCollection
+        Private ReadOnly liste As SqliteParameterCollection
+
+        Friend Sub New(ByVal liste As SqliteParameterCollection)
+            Me.liste = liste
+        End Sub
+
+        Public Sub AddWithValue(ByVal parameterName As String, ByVal value As Object)
+            liste.AddWithValue(parameterName, value)
         End Sub
     End Class
 
     Public Class SqlCeDataAdapter
-        Private ReadOnly sql As String
-        Private ReadOnly baglanti As SqlCeConnection
+        Private ReadOnly komut As SqlCeCommand
 
         Public Sub New(ByVal sql As String, ByVal connection As SqlCeConnection)
-            Me.sql = Cevir(sql)
-            baglanti = connection
+            komut = New SqlCeCommand(sql, connection)
+        End Sub
+
+        Public Sub New(ByVal selectCommand As SqlCeCommand)
+            komut = selectCommand
         End Sub
 
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
-            Using a As New SqliteDataAdapter(sql, baglanti.Baglanti)
+            Using a As New SqliteDataAdapter(komut.Sorgu)
                 Return a.Fill(dataSet, srcTable)
             End Using
         End Function
