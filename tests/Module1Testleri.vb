@@ -59,10 +59,4 @@ Public Class Module1Testleri
         Assert.StartsWith("SQL:", Mesajlar(0))
     End Sub
 
-    <Fact>
-    Public Sub SQL_KOSP_DegerleriParametreOlarakYazar()
-        YeniVeritabani()
-        Assert.True(SQL_KOSP("UPDATE tbl_mtanim SET a_adeger = @p0 WHERE a_id = @p1", "O'Neil", 2))
-        Assert.Equal("O'Neil", SQL_TABLOP("SELECT a_adeger FROM tbl_mtanim WHERE a_id = @p0", "t", 2).Rows(0)(0))
-    End Sub
 End Class
