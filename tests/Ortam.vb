@@ -17,11 +17,24 @@ Public Module Ortam
         Threading.Thread.CurrentThread.CurrentCulture = kultur
         Dim yer As String = Path.Combine(Path.GetTempPath(), "talvilor-" & Guid.NewGuid().ToString("N")) & "/"
         Directory.CreateDirectory(yer)
+        Directory.SetCurrentDirectory(yer)
+        ElAltiKlasorleri()
         Mesajlar.Clear()
         Cevap = DialogResult.Yes
         MesajlariCevapla()
         Return yer
     End Function
+
+    ''' <summary>The handheld's folders, prepared from the repo as start.sh prepares them.</summary>
+    Private Sub ElAltiKlasorleri()
+        Dim kok As String = Path.GetFullPath(Path.Combine(GetType(Ortam).Assembly.Location, "../../../../.."))
+        Directory.CreateDirectory("/e-yaz")
+        Directory.CreateDirectory("/Program Files/obdeto")
+        For Each f As String In Directory.GetFiles(Path.Combine(kok, "src/e-yaz"))
+            File.Copy(f, "/e-yaz/" & Path.GetFileName(f), True)
+        Next
+        File.Copy(Path.Combine(kok, "stubs/Yazdir/bin/Debug/net48/YAZDIR.exe"), "/Program Files/obdeto/YAZDIR.EXE", True)
+    End Sub
 
     ''' <summary>A fresh database built by sqldb's Oluştur (Button1), as the program makes it.</summary>
     Public Function YeniVeritabani() As String
