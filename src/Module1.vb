@@ -1289,6 +1289,18 @@ ATLA:
     End Function
 
     ''' <summary>
+    ''' Under Mono a screen opened with ShowDialog that leaves with Me.Dispose() leaves the
+    ''' screens under it disabled: when the program is idle the topmost modal screen is enabled.
+    ''' </summary>
+    Private Sub ModalDonus(ByVal sender As Object, ByVal e As EventArgs)
+        Dim ust As Form = Nothing
+        For Each f As Form In Application.OpenForms
+            If f.Modal Then ust = f
+        Next
+        If ust IsNot Nothing AndAlso Not ust.Enabled Then ust.Enabled = True
+    End Sub
+
+    ''' <summary>
     ''' The application runs until the modal Ana form closes.
     ''' </summary>
     Public Sub Main()
@@ -1300,6 +1312,7 @@ ATLA:
         kultur.DateTimeFormat.ShortTimePattern = "HH:mm"
         Threading.Thread.CurrentThread.CurrentCulture = kultur
         DEMO = False
+        AddHandler Application.Idle, AddressOf ModalDonus
         frm = New Ana
         frm.ShowDialog()
     End Sub
