@@ -950,7 +950,7 @@ Public Class Odeme
         ' ***********************************
         sql = "" : sql = "Select  a_id, a_baslik, a_adeger, a_sdeger "
         sql += " From tbl_mtanim "
-        sql += " Where  a_id = 12"
+        sql += " Where  a_id = 18"
         TBL = SQL_TABLO(sql, "tanim")
         ' GET MERKEZ IP
         TCPIP = NULA(TBL, 0, "a_adeger")
@@ -959,7 +959,7 @@ Public Class Odeme
         ' ***********************************
         sql = "" : sql = "Select  a_id, a_baslik, a_adeger, a_sdeger "
         sql += " From tbl_mtanim "
-        sql += " Where  a_id = 13"
+        sql += " Where  a_id = 19"
         TBL = SQL_TABLO(sql, "tanim")
         PORT = NULA(TBL, 0, "a_adeger")
         ' ********************************************************

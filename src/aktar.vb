@@ -1266,7 +1266,7 @@ Public Class aktar
                 SQL = SQL & " '" & Tirnak(NULA(Table, sayac, "a_birim")) & "', "
                 SQL = SQL & " '" & Tirnak(NULA(Table, sayac, "a_barkod")) & "', "
                 SQL = SQL & " " & NULD(Table, sayac, "a_sisk") & ", "
-                SQL = SQL & " " & NULD(Table, sayac, "a_skdv") & ", "
+                SQL = SQL & " " & NULD(Table, sayac, "a_sakdvor") & ", "
                 SQL = SQL & " " & NULD(Table, sayac, "a_sfiyat") & ", "
                 SQL = SQL & " " & NULD(Table, sayac, "a_ofiyat1") & ", "
                 SQL = SQL & " " & NULD(Table, sayac, "a_ofiyat2") & ", "

@@ -288,6 +288,7 @@ Cikis:
         Sorgu = Sorgu & " Where  a_id = 19"
         Tablo = SQL_TABLO(Sorgu, "tanim")
         TextBox2.Text = NULA(Tablo, 0, "a_adeger")
+        Lisan(LNG)
     End Sub
 
     Sub Lisan(ByVal L As String)
