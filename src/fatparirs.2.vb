@@ -231,7 +231,7 @@ Partial Public Class fatparirs
         SQL = SQL & " tbl_mirsdet ON tbl_mirsmas.a_tur = tbl_mirsdet.a_tur AND tbl_mirsmas.a_id = tbl_mirsdet.a_id INNER JOIN"
         SQL = SQL & " tbl_mstok ON tbl_mirsdet.a_sid = tbl_mstok.a_id INNER JOIN"
         SQL = SQL & " tbl_mcari ON tbl_mirsmas.a_cid = tbl_mcari.a_id"
-        SQL = SQL & " WHERE (tbl_mirsmas.a_tur = 41) AND (tbl_mirsmas.a_id = " & Fno & ")"
+        SQL = SQL & " WHERE (tbl_mirsmas.a_tur = 40) AND (tbl_mirsmas.a_id = " & Fno & ")"
         Tablo = SQL_TABLO(SQL, "fatdok")
         ' Any other selection keeps the fis.txt template.
         If ComboBox1.Text = "Fatura" Then EFADR = "\e-yaz\fis.txt"

@@ -14,8 +14,8 @@ Partial Public Class fatparirs
 
 
         ' Both language branches bind the same field names and differ only in their headers. The
-        ' grids therefore work the same in either language, and only the price list differs: five
-        ' entries in English, four in Turkish.
+        ' grids therefore work the same in either language, and the price list has the same four
+        ' entries in both.
         If LNG = "E" Then
             Dim Izg1cari As IZGARA
             Izg1cari = New IZGARA
@@ -59,11 +59,10 @@ Partial Public Class fatparirs
 
 
             ListBox1.Items.Clear()
-            ListBox1.Items.Add("(1) Buying  Price    ")
-            ListBox1.Items.Add("(2) Sales Price      ")
-            ListBox1.Items.Add("(3) Special Price (1)")
-            ListBox1.Items.Add("(4) Special Price (2)")
-            ListBox1.Items.Add("(5) Special Price (3)")
+            ListBox1.Items.Add("(1) Sales Price      ")
+            ListBox1.Items.Add("(2) Special Price (1)")
+            ListBox1.Items.Add("(3) Special Price (2)")
+            ListBox1.Items.Add("(4) Special Price (3)")
             ListBox1.SelectedIndex = 0
 
         Else
@@ -303,7 +302,7 @@ Partial Public Class fatparirs
             FIYAT.Items.Add(NULD(TANIM, 0, "a_ofiyat1"))
             FIYAT.Items.Add(NULD(TANIM, 0, "a_ofiyat2"))
             FIYAT.Items.Add(NULD(TANIM, 0, "a_ofiyat3"))
-            ' The price tier follows the row chosen in ListBox1, but FIYAT always holds four
+            ' The price tier follows the row chosen in ListBox1, which lists the same four
             ' prices. If the selection has no matching entry, setting SelectedIndex throws and the
             ' catch falls back to a price of 0.
             FIYAT.SelectedIndex = ListBox1.SelectedIndex

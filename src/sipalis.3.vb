@@ -56,11 +56,10 @@ Partial Public Class sipalis
             End With
 
             Me.ListBox1.Items.Clear()
-            Me.ListBox1.Items.Add("(1) Buying  Price    ")
-            Me.ListBox1.Items.Add("(2) Sales Price      ")
-            Me.ListBox1.Items.Add("(3) Special Price (1)")
-            Me.ListBox1.Items.Add("(4) Special Price (2)")
-            Me.ListBox1.Items.Add("(5) Special Price (3)")
+            Me.ListBox1.Items.Add("(1) Sales Price      ")
+            Me.ListBox1.Items.Add("(2) Special Price (1)")
+            Me.ListBox1.Items.Add("(3) Special Price (2)")
+            Me.ListBox1.Items.Add("(4) Special Price (3)")
             Me.ListBox1.SelectedIndex = 0
         Else
             FRM0 = New IZGARA : With FRM0
