@@ -3,7 +3,7 @@ Partial Public Class Fatura
     ''' <summary>
     ''' Each row is one invoice line. Its a_sid column links the line to tbl_mstok.
     ''' </summary>
-    Public kalem As System.Data.DataTable
+    Public kalem As New System.Data.DataTable
 
     Friend WithEvents DG0 As System.Windows.Forms.DataGrid
     Friend WithEvents DGS As System.Windows.Forms.DataGrid
@@ -38,7 +38,7 @@ Partial Public Class Fatura
 
         End Try
     End Sub
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click, MenuItem8.Click
         Dim SON_KAYITX As Long
         Dim TARA As Double
         Dim EBX As Long = 0
@@ -422,7 +422,7 @@ Partial Public Class Fatura
 
                     COMX = ""
                     COMX = "INSERT INTO tbl_mfatdet"
-                    COMX = COMX & " (a_tur, a_id, a_sira, a_sid, a_mik, a_brfiy, a_kdvy, a_isky, a_kdvt, a_iskt, a_tutar, a_ack)"
+                    COMX = COMX & " (a_tur, a_id, a_sira, a_sid, a_mik, a_brfiy, a_kdvy, a_isky, a_isky1, a_isky2, a_kdvt, a_iskt, a_tutar, a_ack)"
                     COMX = COMX & " VALUES("
                     COMX = COMX & " 10, "
                     COMX = COMX & " " & Val(FAT_NO.Tag) & ", "
@@ -432,6 +432,8 @@ Partial Public Class Fatura
                     COMX = COMX & " " & NULD(kalem, indis, "a_brfiy") & ", "
                     COMX = COMX & " " & NULD(kalem, indis, "a_kdvy") & ", "
                     COMX = COMX & " " & NULD(kalem, indis, "a_isky") & ", "
+                    COMX = COMX & " " & NULD(kalem, indis, "a_isky1") & ", "
+                    COMX = COMX & " " & NULD(kalem, indis, "a_isky2") & ", "
                     COMX = COMX & " " & NULD(kalem, indis, "a_kdvt") & ", "
                     COMX = COMX & " " & NULD(kalem, indis, "a_iskt") & ", "
                     COMX = COMX & " " & NULD(kalem, indis, "a_tutar") & ", "

@@ -1,9 +1,9 @@
 Partial Public Class Fatura
     Inherits System.Windows.Forms.Form
-    Public TA() As String
-    Public TB() As String
-    Public TC() As String
-    Public TD() As String
+    Public TA(50) As String
+    Public TB(50) As String
+    Public TC(50) As String
+    Public TD(50) As String
 
     ''' <summary>
     ''' Prints invoice Fno. It reads the VAT groups, fills and runs the query from kaynak.txt, reads
@@ -396,6 +396,33 @@ Partial Public Class Fatura
         Toplam_ = kurus(Ara_Toplam, NOKTA)
         Return Toplam_
     End Function
+
+    ''' <summary>
+    ''' Fills the totals panel from kalem. Label21 is the total without VAT; Yazdir reads Label16
+    ''' and Label21.
+    ''' </summary>
+    Public Sub Toplam_Bul()
+        Label17.Text = Toplam_Bul("a_iskt")
+        Label18.Text = Toplam_Bul("a_kdvt")
+        Label21.Text = kurus(Toplam_Bul("a_tutar") - Toplam_Bul("a_kdvt"), NOKTA)
+        Label16.Text = Toplam_Bul("a_tutar")
+        Label19.Text = Label16.Text
+    End Sub
+
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+        Label16.Text = "0"
+        Label17.Text = "0"
+        Label18.Text = "0"
+        Label19.Text = "0"
+        Label21.Text = "0"
+        Toplam_Bul()
+        Panel2.Visible = True
+        Panel2.BringToFront()
+    End Sub
+
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        Panel2.Visible = False
+    End Sub
 
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents Label21 As System.Windows.Forms.Label

@@ -124,11 +124,11 @@ Partial Public Class Fatura
         InputPanel1.Enabled = False
     End Sub
 
-    Private Sub TextBox5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox5_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox5.GotFocus, MenuItem14.Click
         InputPanel1.Enabled = True
     End Sub
 
-    Private Sub TextBox5_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox5_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox5.LostFocus, MenuItem15.Click
         InputPanel1.Enabled = False
     End Sub
 
@@ -174,7 +174,7 @@ Partial Public Class Fatura
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, MenuItem5.Click
         Dim kayitno As Long = 0
         Try
             ' With no current row, or a row number outside kalem, the removal throws and the total

@@ -248,6 +248,76 @@ cikis:
 
     End Sub
 
+    ''' <summary>
+    ''' Opens the collection panel for the saved invoice: "Düzelt" when the invoice already has a
+    ''' collection (a_tahid), "Ekle" otherwise, with the customer's balance.
+    ''' </summary>
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+        Dim TBL_FATMAS As New DataTable
+        Dim TBL_NAKITGC As New DataTable
+        If Val(TextBox2.Tag) = 0 Then
+            If LNG = "E" Then
+                MsgBox("Can not be saved collection without the Current Account.", vbOKOnly, "Uyarı")
+            Else
+                MsgBox("Cari Hesap Seçmeden Tahsilat Kaydedilemez.", vbOKOnly, "Uyarı")
+            End If
+            TextBox2.Focus()
+            Exit Sub
+        End If
+        ' Without a saved invoice the panel still opens, but saving stays disabled.
+        If Val(FAT_NO.Tag) = 0 Then
+            If LNG = "E" Then
+                MsgBox("Collection can not be saved without saving the invoice.", vbOKOnly, "Uyarı")
+            Else
+                MsgBox("Fatura Kaydedilmeden Tahsilat Kaydedilemez.", vbOKOnly, "Uyarı")
+            End If
+        End If
+        Button20.Enabled = Val(FAT_NO.Tag) <> 0
+        TBL_FATMAS = SQL_TABLOP("SELECT a_tahid FROM tbl_mfatmas WHERE a_tur = 10 AND a_id = @p0", "fat", Val(FAT_NO.Tag))
+        TBL_NAKITGC = SQL_TABLOP("SELECT a_ack, a_tutar, a_stur, a_vtarih, a_borclu, a_belge, a_banka, a_sube FROM tbl_mnakitgc WHERE a_tur = 23 AND a_id = @p0", "tah", NULN(TBL_FATMAS, 0, "a_tahid"))
+        If TBL_NAKITGC.Rows.Count = 0 Then
+            Button20.Text = "Ekle"
+            Button20.Tag = "0"
+            TextBox11.Text = "Tahsil " & Val(FAT_NO.Tag)
+            TextBox10.Text = ""
+            TextBox10.Tag = "0"
+        Else
+            Button20.Text = "Düzelt"
+            Button20.Tag = NULN(TBL_FATMAS, 0, "a_tahid")
+            ComboBox3.Text = NULA(TBL_NAKITGC, 0, "a_stur")
+            TextBox11.Text = NULA(TBL_NAKITGC, 0, "a_ack")
+            TextBox10.Text = NULA(TBL_NAKITGC, 0, "a_tutar")
+            ' The saved amount is kept so Button20 can take it back out of the balance.
+            TextBox10.Tag = TextBox10.Text
+            D4.Value = NULA(TBL_NAKITGC, 0, "a_vtarih")
+            TextBox12.Text = NULA(TBL_NAKITGC, 0, "a_borclu")
+            TextBox13.Text = NULA(TBL_NAKITGC, 0, "a_belge")
+            TextBox14.Text = NULA(TBL_NAKITGC, 0, "a_banka")
+            TextBox15.Text = NULA(TBL_NAKITGC, 0, "a_sube")
+        End If
+        TBL_FATMAS = SQL_TABLOP("SELECT a_bakiye FROM tbl_mcari WHERE a_id = @p0", "cari", Val(TextBox2.Tag))
+        B_BAKIYE.Text = Format(NULD(TBL_FATMAS, 0, "a_bakiye"), "#,###.00")
+        B_BAKIYE.Tag = NULD(TBL_FATMAS, 0, "a_bakiye")
+        Panel3.Visible = True
+        Panel3.Location = New Point(0 * METRIK, 20 * METRIK)
+        Panel3.Size = New Size(230 * METRIK, 190 * METRIK)
+        Panel3.BringToFront()
+    End Sub
+
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
+        Merkeze_Gonder(10, Val(FAT_NO.Tag), TextBox2)
+    End Sub
+
+    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
+        Panel3.Visible = False
+        TextBox10.Text = ""
+        TextBox11.Text = ""
+    End Sub
+
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
+        TextBox10.Text = CDbl(B_BAKIYE.Tag).ToString(System.Globalization.CultureInfo.InvariantCulture)
+    End Sub
+
     Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
         Panel4.Visible = False
     End Sub
@@ -257,7 +327,7 @@ cikis:
     End Sub
 
 
-    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
+    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click, MenuItem6.Click
         Dim hata As Exception
         Try
             DGS.Select(DGS.CurrentCell.RowNumber)

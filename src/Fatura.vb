@@ -12,7 +12,7 @@ Partial Public Class Fatura
     Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
 
-    Public SAYFA(,) As Char
+    Public SAYFA(1024, 136) As Char
     Public Tablo As DataTable
 
     Public YAZPORT As String
@@ -20,6 +20,7 @@ Partial Public Class Fatura
     Public YAZDARALT As Int64
     Public YAZSATIR As Int64
     Public YAZSUTUN As Int64
+    Public YAZKALEM As Long
     Public YAZBEKLE As Integer
 
     Public EBSATIR As Int64

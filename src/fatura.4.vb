@@ -77,7 +77,7 @@ Partial Public Class Fatura
         ' Closing the screen disposes the form, so it cannot be shown again.
         Dispose()
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click, MenuItem4.Click
         Dim SQL1 As String = ""
         Dim CARI As DataTable
         CARI = New DataTable
