@@ -293,25 +293,25 @@ Partial Public Class Fatura
         '
         Me.Label1.Location = New System.Drawing.Point(3, 3)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(75, 16)
+        Me.Label1.Size = New System.Drawing.Size(68, 16)
         Me.Label1.Text = "Tarih Aralığı"
         '
         'D1
         '
         Me.D1.CustomFormat = "dd.MM.yyyy"
         Me.D1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.D1.Location = New System.Drawing.Point(79, 3)
+        Me.D1.Location = New System.Drawing.Point(70, 3)
         Me.D1.Name = "D1"
-        Me.D1.Size = New System.Drawing.Size(73, 20)
+        Me.D1.Size = New System.Drawing.Size(78, 20)
         Me.D1.TabIndex = 1
         '
         'D2
         '
         Me.D2.CustomFormat = "dd.MM.yyyy"
         Me.D2.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.D2.Location = New System.Drawing.Point(153, 3)
+        Me.D2.Location = New System.Drawing.Point(149, 3)
         Me.D2.Name = "D2"
-        Me.D2.Size = New System.Drawing.Size(73, 20)
+        Me.D2.Size = New System.Drawing.Size(78, 20)
         Me.D2.TabIndex = 2
         '
         'Button1
@@ -350,39 +350,39 @@ Partial Public Class Fatura
         '
         Me.Button10.Location = New System.Drawing.Point(3, 190)
         Me.Button10.Name = "Button10"
-        Me.Button10.Size = New System.Drawing.Size(40, 20)
+        Me.Button10.Size = New System.Drawing.Size(36, 20)
         Me.Button10.TabIndex = 7
         Me.Button10.Text = "Yeni"
         '
         'Button11
         '
-        Me.Button11.Location = New System.Drawing.Point(45, 190)
+        Me.Button11.Location = New System.Drawing.Point(41, 190)
         Me.Button11.Name = "Button11"
-        Me.Button11.Size = New System.Drawing.Size(40, 20)
+        Me.Button11.Size = New System.Drawing.Size(30, 20)
         Me.Button11.TabIndex = 8
         Me.Button11.Text = "Aç"
         '
         'Button12
         '
-        Me.Button12.Location = New System.Drawing.Point(87, 190)
+        Me.Button12.Location = New System.Drawing.Point(73, 190)
         Me.Button12.Name = "Button12"
-        Me.Button12.Size = New System.Drawing.Size(35, 20)
+        Me.Button12.Size = New System.Drawing.Size(30, 20)
         Me.Button12.TabIndex = 9
         Me.Button12.Text = "Sil"
         '
         'Button23
         '
-        Me.Button23.Location = New System.Drawing.Point(124, 190)
+        Me.Button23.Location = New System.Drawing.Point(105, 190)
         Me.Button23.Name = "Button23"
-        Me.Button23.Size = New System.Drawing.Size(60, 20)
+        Me.Button23.Size = New System.Drawing.Size(74, 20)
         Me.Button23.TabIndex = 10
         Me.Button23.Text = "Toplamlar"
         '
         'Button13
         '
-        Me.Button13.Location = New System.Drawing.Point(186, 190)
+        Me.Button13.Location = New System.Drawing.Point(181, 190)
         Me.Button13.Name = "Button13"
-        Me.Button13.Size = New System.Drawing.Size(40, 20)
+        Me.Button13.Size = New System.Drawing.Size(45, 20)
         Me.Button13.TabIndex = 11
         Me.Button13.Text = "Çıkış"
         '
@@ -838,14 +838,14 @@ Partial Public Class Fatura
         '
         Me.TextBox10.Location = New System.Drawing.Point(68, 45)
         Me.TextBox10.Name = "TextBox10"
-        Me.TextBox10.Size = New System.Drawing.Size(75, 19)
+        Me.TextBox10.Size = New System.Drawing.Size(60, 19)
         Me.TextBox10.TabIndex = 40
         '
         'Button26
         '
-        Me.Button26.Location = New System.Drawing.Point(145, 46)
+        Me.Button26.Location = New System.Drawing.Point(130, 46)
         Me.Button26.Name = "Button26"
-        Me.Button26.Size = New System.Drawing.Size(48, 18)
+        Me.Button26.Size = New System.Drawing.Size(63, 18)
         Me.Button26.TabIndex = 41
         Me.Button26.Text = "<-Bakiye"
         '

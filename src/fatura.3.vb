@@ -348,6 +348,9 @@ Partial Public Class Fatura
                 Button2.Text = "Cust."
 
                 Button25.Text = "Not"
+                Button27.Text = "Edit"
+                Button4.Text = "Save"
+                Button6.Text = "Print"
 
                 Label24.Text = "Prn"
                 Label12.Text = "Inv.No"
