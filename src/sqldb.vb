@@ -893,7 +893,7 @@ Public Class sqldb
 
             sorgu = "SELECT SUM(a_mik) AS TOPLAM  "
             sorgu = sorgu & " FROM tbl_mfatdet "
-            sorgu = sorgu & " WHERE (a_tur = 17) AND (a_sid = " & NULN(TBLY, I, "a_id") & ")"
+            sorgu = sorgu & " WHERE (a_tur = 17 or a_tur = 54) AND (a_sid = " & NULN(TBLY, I, "a_id") & ")"
             TBLX = SQL_TABLO(sorgu, "STOK")
             GIRIS = NULD(TBLX, 0, "TOPLAM")
 
@@ -949,15 +949,15 @@ Public Class sqldb
 
             sorgu = "SELECT SUM(a_ttop) AS TOPLAM  "
             sorgu = sorgu & " FROM tbl_mfatmas "
-            ' Invoice types 10 and 11 raise a_bbakiye while lowering stock above. Type 17 raises
-            ' a_abakiye while raising stock.
+            ' Invoice types 10 and 11 raise a_bbakiye while lowering stock above. Types 17 and 54
+            ' raise a_abakiye while raising stock.
             sorgu = sorgu & " WHERE (a_tur = 10 or a_tur = 11) AND (a_cid = " & NULN(TBLZ, I, "a_id") & ")"
             TBLX = SQL_TABLO(sorgu, "CARI")
             BGIRIS = BGIRIS + NULD(TBLX, 0, "TOPLAM")
 
             sorgu = "SELECT SUM(a_ttop) AS TOPLAM  "
             sorgu = sorgu & " FROM tbl_mfatmas "
-            sorgu = sorgu & " WHERE (a_tur = 17) AND (a_cid = " & NULN(TBLZ, I, "a_id") & ")"
+            sorgu = sorgu & " WHERE (a_tur = 17 or a_tur = 54) AND (a_cid = " & NULN(TBLZ, I, "a_id") & ")"
             TBLX = SQL_TABLO(sorgu, "CARI")
             ' a_ttop is the document total from the header, not a sum of its lines. A header whose
             ' total disagrees with its lines is taken as stored.
