@@ -32,8 +32,8 @@ Public Class Rapor
     ''' </summary>
     Public YAZBEKLE As Long = 0
     ''' <summary>
-    ''' Printed as-is in the report headers. It stays empty unless it is assigned before a report
-    ''' runs.
+    ''' Printed as-is in the report headers. Read at load from tbl_pdatanim (a_per), which aktar
+    ''' fills from the T line of kart.dat; the last row stored is used.
     ''' </summary>
     Public PERSONEL As String = ""
     ''' <summary>
@@ -364,6 +364,12 @@ Public Class Rapor
         SQL_Cumle = SQL_Cumle & " Where  a_id = 7"
         Tablo = SQL_TABLO(SQL_Cumle, "tanim")
         YAZBEKLE = NULN(Tablo, 0, "a_sdeger")
+
+        SQL_Cumle = ""
+        SQL_Cumle = "Select a_per, a_depo From tbl_pdatanim"
+        Tablo = SQL_TABLO(SQL_Cumle, "pdatanim")
+        PERSONEL = NULA(Tablo, Tablo.Rows.Count - 1, "a_per")
+        DEPO = NULA(Tablo, Tablo.Rows.Count - 1, "a_depo")
 
         ' Only "E" switches the captions to English. Any other value keeps the Turkish texts set
         ' in the designer.

@@ -873,7 +873,7 @@ Public Class aktar
         Streamer = New System.IO.StreamWriter("\e-yaz\sayim.dat", False)
         For i = 0 To Veri.Rows.Count - 1
             ' Zero and negative counts are not written.
-            If NULN(Veri, i, "a_sayim") <= 0 Then
+            If NULD(Veri, i, "a_sayim") <= 0 Then
             Else
                 Satir = ""
                 Satir = NULA(Veri, i, "a_id")
