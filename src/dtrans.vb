@@ -388,7 +388,7 @@ Public Class dtrans
         sqlstr &= " From tbl_drdet "
         sqlstr &= " Where a_id = " & Val(LFISNO.Text) & " AND a_sid = " & Val(TextBox1.Tag) & ""
         dt = SQL_TABLO(sqlstr, "T")
-        Onceki_Miktar = NULN(dt, 0, "a_mik")
+        Onceki_Miktar = NULD(dt, 0, "a_mik")
         sqlstr = ""
         sqlstr = "Delete "
         sqlstr &= " From tbl_drdet "

@@ -16,11 +16,11 @@ Public Module Kartlar
         Return New Double() {NULD(t, 0, "a_bbakiye"), NULD(t, 0, "a_abakiye"), NULD(t, 0, "a_bakiye")}
     End Function
 
-    ''' <summary>Makes the grid row holding a_id the current one, as a tap on it would.</summary>
-    Public Sub Sec(ByVal dg As DataGrid, ByVal id As Long)
+    ''' <summary>Makes the grid row whose column alan holds id the current one, as a tap on it would.</summary>
+    Public Sub Sec(ByVal dg As DataGrid, ByVal id As Long, Optional ByVal alan As String = "a_id")
         Dim t As DataTable = CType(dg.DataSource, DataTable)
         For r As Integer = 0 To t.Rows.Count - 1
-            If CLng(t.Rows(r)("a_id")) = id Then dg.CurrentCell = New DataGridCell(r, 1)
+            If CLng(t.Rows(r)(alan)) = id Then dg.CurrentCell = New DataGridCell(r, 1)
         Next
     End Sub
 
