@@ -944,11 +944,11 @@ ATLA:
         Dim DTB As New DataTable
         Dim sql As String = ""
         If Dosya = "tbl_stok" Then
-            sql = "" : sql = "SELECT MAX(a_kod) AS EB" : sql = sql & " FROM tbl_stok"
+            sql = "" : sql = "SELECT MAX(a_kod) AS EB" : sql = sql & " FROM tbl_mstok"
             DTB = SQL_TABLO(sql, "tbl")
         End If
         If Dosya = "tbl_cari" Then
-            sql = "" : sql = "SELECT MAX(a_kod) AS EB" : sql = sql & " FROM tbl_cari"
+            sql = "" : sql = "SELECT MAX(a_kod) AS EB" : sql = sql & " FROM tbl_mcari"
             DTB = SQL_TABLO(sql, "tbl")
         End If
         sayi = NULN(DTB, 0, "EB") + 1
