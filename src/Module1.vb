@@ -1300,8 +1300,18 @@ ATLA:
         kultur.DateTimeFormat.ShortTimePattern = "HH:mm"
         Threading.Thread.CurrentThread.CurrentCulture = kultur
         DEMO = False
+        AddHandler Application.Idle, AddressOf Bosta
         frm = New Ana
         frm.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' A screen leaves with Me.Dispose(), which ends its ShowDialog as on the handheld; Mono then
+    ''' leaves disabled the forms the dialog disabled, so the newest open form is enabled again.
+    ''' </summary>
+    Private Sub Bosta(ByVal sender As Object, ByVal e As EventArgs)
+        Dim n As Integer = Application.OpenForms.Count
+        If n > 0 AndAlso Not Application.OpenForms(n - 1).Enabled Then Application.OpenForms(n - 1).Enabled = True
     End Sub
 
     ''' <summary>

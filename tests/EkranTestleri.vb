@@ -4,24 +4,39 @@ Imports System.Reflection
 Public Class EkranTestleri
 
     <Fact>
-    Public Sub Main_AnayiAcar_HakSurumuVeBaglantiyiGosterir()
+    Public Sub Main_AnayiAcar_HakIkiYoldanAcilir_AnaYenidenKullanilir()
         YeniVeritabani()
         File.WriteAllText("bag.txt", "Deneme = " & Dosya & vbLf)
         Dim gorulen As New List(Of String)
+        Dim adim As Integer = 0
         Dim saat As New Timer With {.Interval = 100}
+        Dim kapat As New Timer With {.Interval = 100}
+        AddHandler kapat.Tick, Sub()
+                                   kapat.Stop()
+                                   Dim h As hak = Application.OpenForms.OfType(Of hak)().First()
+                                   gorulen.Add(h.Label1.Text)
+                                   Tikla(h, "Button1_Click")
+                               End Sub
         AddHandler saat.Tick, Sub()
                                   Dim ana As Ana = Application.OpenForms.OfType(Of Ana)().FirstOrDefault()
                                   If ana Is Nothing OrElse Not ana.Visible Then Return
-                                  saat.Stop()
-                                  Tikla(ana, "LinkLabel7_Click")
-                                  Dim h As hak = Application.OpenForms.OfType(Of hak)().First()
-                                  gorulen.AddRange({ana.LinkLabel7.Text, h.Label1.Text, h.Label2.Text, h.Label3.Text})
-                                  Tikla(h, "Button1_Click")
-                                  Tikla(ana, "LinkLabel2_Click")
+                                  adim += 1
+                                  If adim = 1 Then
+                                      Tikla(ana, "LinkLabel7_Click")
+                                      Dim h As hak = Application.OpenForms.OfType(Of hak)().First()
+                                      gorulen.AddRange({ana.LinkLabel7.Text, h.Label1.Text, h.Label2.Text, h.Label3.Text})
+                                      Tikla(h, "Button1_Click")
+                                      kapat.Start()
+                                      Tikla(ana, "MenuItem32_Click")
+                                  Else
+                                      saat.Stop()
+                                      gorulen.Add(CStr(ana.Enabled))
+                                      Tikla(ana, "LinkLabel2_Click")
+                                  End If
                               End Sub
         saat.Start()
         Module1.Main()
-        Assert.Equal({"T-Set Mini 7.0.2", "T-Set Mini 7.0.2", "Deneme", Dosya}, gorulen)
+        Assert.Equal({"T-Set Mini 7.0.2", "T-Set Mini 7.0.2", "Deneme", Dosya, "T-Set Mini 7.0.2", "True"}, gorulen)
         Assert.Equal("T", File.ReadAllLines("lng.txt")(0))
     End Sub
 
