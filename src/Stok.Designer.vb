@@ -21,6 +21,7 @@ Partial Class Stok
     Private Sub InitializeComponent()
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
         Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.ComboBox1 = New System.Windows.Forms.ComboBox
         Me.TextBox5 = New System.Windows.Forms.TextBox
         Me.Button1 = New System.Windows.Forms.Button
@@ -72,7 +73,12 @@ Partial Class Stok
         '
         'MenuItem1
         '
-        Me.MenuItem1.Text = "Çıkış"
+        Me.MenuItem1.MenuItems.Add(Me.MenuItem2)
+        Me.MenuItem1.Text = "Menü"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Text = "Çıkış"
         '
         'ComboBox1
         '
@@ -428,7 +434,7 @@ Partial Class Stok
         'Button4
         '
         Me.Button4.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
-        Me.Button4.Location = New System.Drawing.Point(142, 351)
+        Me.Button4.Location = New System.Drawing.Point(128, 351)
         Me.Button4.Name = "Button4"
         Me.Button4.Size = New System.Drawing.Size(70, 24)
         Me.Button4.TabIndex = 15
@@ -459,6 +465,7 @@ Partial Class Stok
     End Sub
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button

@@ -28,7 +28,8 @@ Public Class cari
         Select Case L
             Case "E"
                 Me.Text = "Current Account Cards"
-                MenuItem1.Text = "Exit"
+                MenuItem1.Text = "Menu"
+                MenuItem2.Text = "Exit"
                 Button1.Text = "Find"
                 Button2.Text = "Open"
                 Button3.Text = "New"
@@ -128,7 +129,7 @@ Public Class cari
         End Try
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Me.Dispose()
     End Sub
 End Class

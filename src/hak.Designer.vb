@@ -21,6 +21,7 @@ Partial Class hak
     Private Sub InitializeComponent()
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
         Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -35,7 +36,12 @@ Partial Class hak
         '
         'MenuItem1
         '
-        Me.MenuItem1.Text = "Kapat"
+        Me.MenuItem1.MenuItems.Add(Me.MenuItem2)
+        Me.MenuItem1.Text = "Menü"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Text = "Kapat"
         '
         'Label1
         '
@@ -108,6 +114,7 @@ Partial Class hak
     End Sub
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label

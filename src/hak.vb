@@ -21,11 +21,12 @@ Public Class hak
                 Label4.Text = "Connection"
                 Label5.Text = "File"
                 Button1.Text = "Close"
-                MenuItem1.Text = "Close"
+                MenuItem1.Text = "Menu"
+                MenuItem2.Text = "Close"
         End Select
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, MenuItem1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, MenuItem2.Click
         Me.Dispose()
     End Sub
 End Class

@@ -21,6 +21,7 @@ Partial Class tanim
     Private Sub InitializeComponent()
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
         Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.ListBox1 = New System.Windows.Forms.ListBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.TextBox1 = New System.Windows.Forms.TextBox
@@ -36,7 +37,12 @@ Partial Class tanim
         '
         'MenuItem1
         '
-        Me.MenuItem1.Text = "Çıkış"
+        Me.MenuItem1.MenuItems.Add(Me.MenuItem2)
+        Me.MenuItem1.Text = "Menü"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Text = "Çıkış"
         '
         'ListBox1
         '
@@ -120,6 +126,7 @@ Partial Class tanim
     End Sub
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox

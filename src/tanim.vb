@@ -28,7 +28,8 @@ Public Class tanim
                 Label1.Text = "Text Value"
                 Label2.Text = "Number Value"
                 Button1.Text = "Save"
-                MenuItem1.Text = "Exit"
+                MenuItem1.Text = "Menu"
+                MenuItem2.Text = "Exit"
         End Select
     End Sub
 
@@ -55,7 +56,7 @@ Public Class tanim
         End If
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Me.Dispose()
     End Sub
 End Class
