@@ -3,23 +3,15 @@ Public Class Stok
     Private Sub Stok_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim IZGR As New IZGARA
         IZGR.Yeni("stok")
-        If LNG = "E" Then
-            IZGR.Kolon_Ekle("İd", "a_id", 0 * METRIK, "")
-            IZGR.Kolon_Ekle("Code", "a_kod", 60 * METRIK, "")
-            IZGR.Kolon_Ekle("Name", "a_adi", 100 * METRIK, "")
-            IZGR.Kolon_Ekle("Price", "a_sfiyat", 50 * METRIK, "")
-            IZGR.Kolon_Ekle("Quantity", "a_kalan", 50 * METRIK, "")
-            ComboBox1.Items.Add("Name")
-            ComboBox1.Items.Add("Code")
-        Else
-            IZGR.Kolon_Ekle("İd", "a_id", 0 * METRIK, "")
-            IZGR.Kolon_Ekle("Kodu", "a_kod", 60 * METRIK, "")
-            IZGR.Kolon_Ekle("Adı", "a_adi", 100 * METRIK, "")
-            IZGR.Kolon_Ekle("Fiyat", "a_sfiyat", 50 * METRIK, "")
-            IZGR.Kolon_Ekle("Miktar", "a_kalan", 50 * METRIK, "")
-            ComboBox1.Items.Add("Adı")
-            ComboBox1.Items.Add("Kodu")
-        End If
+        Dim B() As String = {"Kodu", "Adı", "Fiyat", "Miktar"}
+        If LNG = "E" Then B = New String() {"Code", "Name", "Price", "Quantity"}
+        IZGR.Kolon_Ekle("İd", "a_id", 0 * METRIK, "")
+        IZGR.Kolon_Ekle(B(0), "a_kod", 60 * METRIK, "")
+        IZGR.Kolon_Ekle(B(1), "a_adi", 100 * METRIK, "")
+        IZGR.Kolon_Ekle(B(2), "a_sfiyat", 50 * METRIK, "")
+        IZGR.Kolon_Ekle(B(3), "a_kalan", 50 * METRIK, "")
+        ComboBox1.Items.Add(B(1))
+        ComboBox1.Items.Add(B(0))
         IZGR.Yukle(Me.DG0)
         ComboBox1.SelectedIndex = 0
         Lisan(LNG)

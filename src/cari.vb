@@ -3,21 +3,14 @@ Public Class cari
     Private Sub cari_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim IZGR As New IZGARA
         IZGR.Yeni("cari")
-        If LNG = "E" Then
-            IZGR.Kolon_Ekle("İd", "a_id", 0 * METRIK, "")
-            IZGR.Kolon_Ekle("Code", "a_kod", 60 * METRIK, "")
-            IZGR.Kolon_Ekle("Name", "a_adi", 120 * METRIK, "")
-            IZGR.Kolon_Ekle("Balance", "a_bakiye", 60 * METRIK, "")
-            ComboBox1.Items.Add("Name")
-            ComboBox1.Items.Add("Code")
-        Else
-            IZGR.Kolon_Ekle("İd", "a_id", 0 * METRIK, "")
-            IZGR.Kolon_Ekle("Kodu", "a_kod", 60 * METRIK, "")
-            IZGR.Kolon_Ekle("Adı", "a_adi", 120 * METRIK, "")
-            IZGR.Kolon_Ekle("Bakiye", "a_bakiye", 60 * METRIK, "")
-            ComboBox1.Items.Add("Adı")
-            ComboBox1.Items.Add("Kodu")
-        End If
+        Dim B() As String = {"Kodu", "Adı", "Bakiye"}
+        If LNG = "E" Then B = New String() {"Code", "Name", "Balance"}
+        IZGR.Kolon_Ekle("İd", "a_id", 0 * METRIK, "")
+        IZGR.Kolon_Ekle(B(0), "a_kod", 60 * METRIK, "")
+        IZGR.Kolon_Ekle(B(1), "a_adi", 120 * METRIK, "")
+        IZGR.Kolon_Ekle(B(2), "a_bakiye", 60 * METRIK, "")
+        ComboBox1.Items.Add(B(1))
+        ComboBox1.Items.Add(B(0))
         IZGR.Yukle(Me.DG0)
         ComboBox1.SelectedIndex = 0
         Lisan(LNG)
