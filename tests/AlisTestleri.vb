@@ -31,12 +31,16 @@ Public Class AlisTestleri
         Return String.Join(" ", alan.Select(Function(a) t.Rows(0)(a)))
     End Function
 
-    Private Function Yazici() As String
+    ''' <summary>Prints (Yaz) and returns out.txt once the printer stand-in has spooled the same text.</summary>
+    Private Function Yazdir(ByVal f As Form) As String
+        Tikla(f, "Button7_Click")
+        Dim cikti As String = File.ReadAllText("out.txt")
         For i As Integer = 1 To 100
-            If File.Exists("yazici.txt") Then Return File.ReadAllText("yazici.txt")
+            If File.Exists("yazici.txt") Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Return ""
+        Assert.Equal(cikti, File.ReadAllText("yazici.txt"))
+        Return cikti
     End Function
 
     <Fact>
@@ -52,12 +56,10 @@ Public Class AlisTestleri
         Assert.Equal("2", Satir("SELECT COUNT(*) FROM tbl_mfatdet WHERE a_tur = 17 AND a_id = 1"))
         Assert.Equal("162.84 -162.84 2", Satir("SELECT a_abakiye, a_bakiye, (SELECT a_kalan FROM tbl_mstok WHERE a_id = 1) FROM tbl_mcari"))
 
-        Tikla(f, "Button7_Click")
-        Dim cikti As String = File.ReadAllText("out.txt")
+        Dim cikti As String = Yazdir(f)
         Assert.Contains("DEKONT", cikti)
         Assert.Matches("Un +2\.00 +KG +10\.00 +23\.60", cikti)
         Assert.Matches("Genel Toplam +162\.84", cikti)
-        Assert.Equal(cikti, Yazici())
         f.Dispose()
     End Sub
 
@@ -121,11 +123,9 @@ Public Class AlisTestleri
         Assert.Equal("98-1 21.05 116.95 138 2", Satir("SELECT a_belge, a_tkdv, a_tara, a_ttop, (SELECT COUNT(*) FROM tbl_mirsadet) FROM tbl_mirsamas WHERE a_tur = 98 AND a_id = 1"))
         Assert.Equal("0 0", Satir("SELECT a_abakiye, (SELECT a_kalan FROM tbl_mstok WHERE a_id = 1) FROM tbl_mcari"))
 
-        Tikla(f, "Button7_Click")
-        Dim cikti As String = File.ReadAllText("out.txt")
+        Dim cikti As String = Yazdir(f)
         Assert.Matches("Seker +1\.00 +KG +118\.00 +100\.00", cikti)
         Assert.Matches("Genel Toplam +138\.00", cikti)
-        Assert.Equal(cikti, Yazici())
         f.Dispose()
     End Sub
 
