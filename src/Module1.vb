@@ -1301,16 +1301,22 @@ ATLA:
     End Sub
 
     ''' <summary>
+    ''' The handheld's regional settings: DateTr2en reads ToShortDateString as MM/dd/yy.
+    ''' </summary>
+    Sub Bolge_Ayari()
+        Dim kultur As Globalization.CultureInfo = CType(Globalization.CultureInfo.InvariantCulture.Clone(), Globalization.CultureInfo)
+        kultur.DateTimeFormat.ShortDatePattern = "MM/dd/yy"
+        kultur.DateTimeFormat.ShortTimePattern = "HH:mm"
+        Threading.Thread.CurrentThread.CurrentCulture = kultur
+    End Sub
+
+    ''' <summary>
     ''' The application runs until the modal Ana form closes.
     ''' </summary>
     Public Sub Main()
         Dim frm As Ana
         Dim say As Integer = 0
-        ' The handheld's regional settings: DateTr2en reads ToShortDateString as MM/dd/yy.
-        Dim kultur As Globalization.CultureInfo = CType(Globalization.CultureInfo.InvariantCulture.Clone(), Globalization.CultureInfo)
-        kultur.DateTimeFormat.ShortDatePattern = "MM/dd/yy"
-        kultur.DateTimeFormat.ShortTimePattern = "HH:mm"
-        Threading.Thread.CurrentThread.CurrentCulture = kultur
+        Bolge_Ayari()
         DEMO = False
         AddHandler Application.Idle, AddressOf ModalDonus
         frm = New Ana

@@ -11,10 +11,7 @@ Public Module Ortam
 
     ''' <summary>Culture as Module1.Main sets it, and a new empty database file in a folder of its own.</summary>
     Public Function YeniKlasor() As String
-        Dim kultur As Globalization.CultureInfo = CType(Globalization.CultureInfo.InvariantCulture.Clone(), Globalization.CultureInfo)
-        kultur.DateTimeFormat.ShortDatePattern = "MM/dd/yy"
-        kultur.DateTimeFormat.ShortTimePattern = "HH:mm"
-        Threading.Thread.CurrentThread.CurrentCulture = kultur
+        Bolge_Ayari()
         Dim yer As String = Path.Combine(Path.GetTempPath(), "talvilor-" & Guid.NewGuid().ToString("N")) & "/"
         Directory.CreateDirectory(yer)
         Directory.SetCurrentDirectory(yer)
