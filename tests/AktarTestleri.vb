@@ -1,5 +1,5 @@
-' Transfer files (aktar): kart.dat in, islem.dat / sayim.dat / dtrans.dat out; Rapor's header
-' names from what kart.dat's T line stored.
+' Transfer files (aktar): kart.dat in, islem.dat / sayim.dat / dtrans.dat out; Rapor's stock
+' report on the serial printer, its header naming what kart.dat's T line stored.
 Public Class AktarTestleri
 
     <Fact>
@@ -67,8 +67,11 @@ Public Class AktarTestleri
     End Sub
 
     <Fact>
-    Public Sub Rapor_BasliktakiPersonelVeDepo_SonTSatirindan()
+    Public Sub Rapor_StokDurum_BasliktaSonTSatiri_YaziciyaGider()
         YeniVeritabani()
+        KartlariYaz()
+        SQL_KOS("UPDATE tbl_mtanim SET a_sdeger = 0 WHERE a_id = 7")
+        SQL_KOS("UPDATE tbl_mstok SET a_giren = 20, a_cikan = 2, a_kalan = 18 WHERE a_id = 1")
         Dim f As New Rapor
         f.Show()
         Assert.Equal("", f.PERSONEL & f.DEPO)
@@ -77,7 +80,15 @@ Public Class AktarTestleri
         SQL_KOSP("INSERT INTO tbl_pdatanim (a_per, a_depo) VALUES (@p0, @p1)", "Mehmet", "Arac 34")
         f = New Rapor
         f.Show()
-        Assert.Equal("Mehmet|Arac 34", f.PERSONEL & "|" & f.DEPO)
+        Tikla(f, "Button3_Click")
+        Assert.Equal("Rapor Tamamlandı", Mesajlar.Last())
+        Dim basili As String() = File.ReadAllLines("yazici.txt").Select(Function(l) l.TrimEnd(" "c)).ToArray()
+        Assert.StartsWith("Stok Durum Raporu  | " & Date.Today.ToString("MM/dd/yy") & " | ", basili(1))
+        Assert.EndsWith(" | Mehmet | Arac 34", basili(1))
+        Assert.Equal(New String() {Chr(15), "", " STOK KODU            STOK ADI" & Space(48) & "GIRIS    SATILAN      KALAN",
+                     " S001                 Elma" & Space(55) & "20          2         18",
+                     " S002                 Armut" & Space(55) & "0          0          0", "",
+                     " Toplamlar            :" & Space(58) & "20          2         18", Chr(12)}, basili.Where(Function(l, i) i <> 1 AndAlso i <> 4))
         f.Dispose()
     End Sub
 

@@ -43,6 +43,7 @@ Public Class NakitTestleri
     Public Sub Tahsilat_TurlerEkleListeleDuzeltSilYazdir()
         YeniVeritabani()
         KartlariYaz()
+        SQL_KOS("UPDATE tbl_mtanim SET a_sdeger = 0 WHERE a_id = 7")
         Dim f As New Tahsilat
         f.Show()
         ' No customer chosen: refused.
@@ -88,13 +89,13 @@ Public Class NakitTestleri
         Tikla(f, "Button4_Click")
         Assert.Equal({1000.0, 50.0, 950.0}, Bakiye(1))
         Assert.Equal({0.0, 170.0, -170.0}, Bakiye(2))
-        ' Receipt of the Kredi 50 laid out from kaynak2.txt and Tahsilat.txt; Bastir's serial port
-        ' then stops on Mono's unimplemented SerialPort setters (it runs only on a device).
+        ' Receipt of the Kredi 50 laid out from kaynak2.txt and Tahsilat.txt, sent to the serial
+        ' printer of settings row 2 (COM5).
         Sec(f.DG0, 2)
-        Assert.Throws(Of NotImplementedException)(Sub() Tikla(f, "MenuItem9_Click"))
-        Assert.Equal({"TAHSILAT MAKBUZU                       2", Date.Today.ToString("MM/dd/yy"), "C002", "Veli", "",
-                      "Tur                                Tutar", "KREDİ                              50.00", "",
-                      "Elli TL"}, Sayfa(f.SAYFA, 9))
+        Tikla(f, "MenuItem9_Click")
+        Assert.Equal(New String() {Chr(15), " TAHSILAT MAKBUZU                       2", " " & Date.Today.ToString("MM/dd/yy"), " C002", " Veli", "",
+                      " Tur                                Tutar", " KREDI                              50.00", "",
+                      " Elli TL"}, File.ReadAllLines("yazici.txt").Select(Function(l) l.TrimEnd()))
         ' Delete it: Veli's collections drop by 50.
         Tikla(f, "MenuItem12_Click")
         Assert.Equal({0.0, 120.0, -120.0}, Bakiye(2))
@@ -127,7 +128,7 @@ Public Class NakitTestleri
         Tikla(f, "Button4_Click")
         Assert.Equal({1325.5, 0.0, 1325.5}, Bakiye(1))
         Sec(f.DG0, 1)
-        Assert.Throws(Of NotImplementedException)(Sub() Tikla(f, "MenuItem9_Click"))
+        Tikla(f, "MenuItem9_Click")
         Assert.Equal("ODEME MAKBUZU", Sayfa(f.SAYFA, 9)(0).Substring(0, 13))
         Assert.Equal("ÇEK                               250.00", Sayfa(f.SAYFA, 9)(6))
         Assert.Equal("İkiyüzElli TL", Sayfa(f.SAYFA, 9)(8))
