@@ -42,4 +42,39 @@ Public Class SqldbTestleri
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Sqldb_TablolariGuncelle_EskiVeritabaninaKolonListeleriniBirKezEkler()
+        YeniVeritabani()
+        KartlariYaz()
+        ' An older layout with data: the later columns are missing, but a_risk is there, so the
+        ' list a_risk, a_risklim fails whole and a_risklim stays out.
+        For Each k As String() In {({"tbl_mstok", "a_ofiyat1"}), ({"tbl_mstok", "a_ofiyat2"}), ({"tbl_mstok", "a_ofiyat3"}), ({"tbl_mcari", "a_son"}),
+                                   ({"tbl_mcari", "a_sonk"}), ({"tbl_mcari", "a_risklim"})}
+            SQL_KOS("ALTER TABLE " & k(0) & " DROP COLUMN " & k(1), True)
+        Next
+        Dim f As New sqldb
+        f.Show()
+        Tikla(f, "Button3_Click")
+        Assert.Equal("İşlem tamamlandı", Mesajlar.Last())
+        Dim sonra As String = Kolonlar("tbl_mstok") & "/" & Kolonlar("tbl_mcari")
+        For Each k As String In {",a_ofiyat1,a_ofiyat2,a_ofiyat3,", ",a_son,a_sonk,"}
+            Assert.Contains(k, sonra)
+        Next
+        Assert.DoesNotContain("a_risklim", sonra)
+        Assert.Equal(2, Tablo("SELECT a_ofiyat1, a_son FROM tbl_mstok, tbl_mcari WHERE tbl_mstok.a_id = tbl_mcari.a_id").Rows.Count)
+        Tikla(f, "Button3_Click")
+        Assert.Equal(sonra, Kolonlar("tbl_mstok") & "/" & Kolonlar("tbl_mcari"))
+        ' Onar on a file that is not there: the engine's error is shown and no file is made.
+        Dosya = Dosya & ".yok"
+        DosyaYolu()
+        Tikla(f, "Button4_Click")
+        Assert.StartsWith("The database file cannot be found.", Mesajlar.Last())
+        Assert.False(File.Exists(Dosya))
+        f.Dispose()
+    End Sub
+
+    Private Function Kolonlar(ByVal ad As String) As String
+        Return "," & String.Join(",", Tablo("PRAGMA table_info(" & ad & ")").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("name")))) & ","
+    End Function
+
 End Class

@@ -78,8 +78,20 @@ Namespace System.Data.SqlServerCe
             End Get
         End Property
 
+        ' SQLite adds one column per ALTER TABLE; a column list runs as one ALTER per column in one
+        ' transaction, so that when one of them fails none of the others is added.
         Public Function ExecuteNonQuery() As Integer
-            Return Sorgu.ExecuteNonQuery()
+            Dim m As Match = Regex.Match(Sorgu.CommandText, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If Not m.Success Then Return Sorgu.ExecuteNonQuery()
+            Using t As SqliteTransaction = Sorgu.Connection.BeginTransaction()
+                For Each kolon As String In Regex.Split(m.Groups(2).Value, ",(?![^(]*\))")
+                    Using k As New SqliteCommand("ALTER TABLE " & m.Groups(1).Value & " ADD " & kolon.Trim(), Sorgu.Connection, t)
+                        k.ExecuteNonQuery()
+                    End Using
+                Next
+                t.Commit()
+            End Using
+            Return 0
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -136,6 +148,7 @@ Namespace System.Data.SqlServerCe
 
         ' SQLite keeps no corrupted rows to recover: the file is checked and compacted.
         Public Sub Repair(ByVal connectionString As String, ByVal options As RepairOption)
+            If Not File.Exists(dosya) Then Throw New SqliteException("The database file cannot be found. [ Data Source = " & dosya & " ]")
             Using c As SqliteConnection = Ac(dosya)
                 c.Open()
                 Using k As New SqliteCommand("PRAGMA integrity_check", c)
