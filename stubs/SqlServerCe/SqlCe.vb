@@ -35,6 +35,12 @@ Namespace System.Data.SqlServerCe
         Function Ac(ByVal dosya As String) As SqliteConnection
             Return New SqliteConnection("Data Source=" & dosya & ";Version=3")
         End Function
+
+        ' The engine reports a missing file instead of letting SQLite create an empty one.
+        Function Var(ByVal dosya As String) As String
+            If Not File.Exists(dosya) Then Throw New SqliteException("The database file cannot be found. [ Data Source = " & dosya & " ]")
+            Return dosya
+        End Function
     End Module
 
     Public Class SqlCeConnection
@@ -47,8 +53,7 @@ Namespace System.Data.SqlServerCe
         End Sub
 
         Public Sub Open()
-            If Not File.Exists(dosya) Then Throw New SqliteException("The database file cannot be found. [ Data Source = " & dosya & " ]")
-            Baglanti = Ac(dosya)
+            Baglanti = Ac(Var(dosya))
             Baglanti.Open()
         End Sub
 
@@ -148,8 +153,7 @@ Namespace System.Data.SqlServerCe
 
         ' SQLite keeps no corrupted rows to recover: the file is checked and compacted.
         Public Sub Repair(ByVal connectionString As String, ByVal options As RepairOption)
-            If Not File.Exists(dosya) Then Throw New SqliteException("The database file cannot be found. [ Data Source = " & dosya & " ]")
-            Using c As SqliteConnection = Ac(dosya)
+            Using c As SqliteConnection = Ac(Var(dosya))
                 c.Open()
                 Using k As New SqliteCommand("PRAGMA integrity_check", c)
                     Dim r As String = Convert.ToString(k.ExecuteScalar())
