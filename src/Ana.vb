@@ -106,9 +106,8 @@ Public Class Ana
             B_SQL = "Persist Security Info = False; Data Source = '" + Dosya + "';Password = ''; File Mode = 'shared read'; Max Database Size = 256; Max Buffer Size = 1024"
 
         End Try
-        ' The first entry is the default connection. This assumes the list holds at least one
-        ' entry.
-        ListBox1.SelectedIndex = 0
+        ' The first entry is the default connection. An empty list leaves nothing selected.
+        If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
         Try
             Dosya = Mid(ListBox1.Text, 101, Len(ListBox1.Text))
             Dosya = Trim(Dosya)
@@ -159,9 +158,10 @@ Public Class Ana
 
         End If
 
-        ' Must run after the labels are set above, because the "E" branch overwrites control
-        ' texts, Label2 included.
+        ' Runs after the labels are set above. The "E" branch overwrites control texts, Label2
+        ' included, so Label2 is set again afterwards.
         Lisan(LNG)
+        Label2.Text = Baslik
 
     End Sub
     Sub Lisan(ByVal L As String)
