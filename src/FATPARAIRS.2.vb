@@ -39,8 +39,8 @@ Partial Public Class fatparairs
             ' An error here only means it was already closed.
             Try
                 ' The fixed COM6 above is always replaced by the port read from the template.
-                SerialPort1.PortName = YAZPORT
                 SerialPort1.Close()
+                SerialPort1.PortName = YAZPORT
             Catch ex As Exception
             End Try
             Try
@@ -76,6 +76,10 @@ Partial Public Class fatparairs
                     System.Threading.Thread.Sleep(YAZBEKLE)
                 Catch ex As Exception
                     MsgBox("Port Yazdir : " & ex.Message)
+                    Try
+                        SerialPort1.Close()
+                    Catch ex2 As Exception
+                    End Try
                     Exit Sub
                 End Try
 
