@@ -321,9 +321,9 @@ Partial Public Class Fatura
                 streamReader2.Close()
             End Using
         Catch ex As Exception
-            ' After this message, layout continues with whatever lines were read before the
-            ' failure.
+            ' After this message, nothing is printed.
             MsgBox("Evrak Tasarımı Okunamadı : " & B_)
+            Exit Sub
         End Try
 
         ' A negative or oversized value falls back to the maximum. Zero is kept, and then nothing
