@@ -129,27 +129,27 @@ Partial Public Class Fatura
                 sql = sql & " SET a_bbakiye = " & bbakiye & ", a_abakiye = " & abakiye & ", a_bakiye = " & bakiye & ""
                 sql = sql & " WHERE(a_id = " & Val(TextBox2.Tag) & ")"
                 SQL_KOS(sql, False)
-            End If
 
 
-            ' A nonzero FAT_NO.Tag means the invoice is already stored. The collection amount, its
-            ' type and the new collection id are then written onto that type 10 invoice.
-            If Val(FAT_NO.Tag) <> 0 Then
-                sql = ""
-                sql = "Update tbl_mfatmas"
-                sql = sql & " SET "
-                sql = sql & " a_tahsilat = " & Val(TextBox10.Text) & " , "
-                sql = sql & " a_tahtur   = '" & Replace(ComboBox3.Text, "'", "''") & "' , "
-                sql = sql & " a_tahid    = " & tahsilat_id & "  "
-                sql = sql & " WHERE (a_tur = 10) AND (a_id = " & Val(FAT_NO.Tag) & " )"
-                SQL_KOS(sql, False)
-            End If
+                ' A nonzero FAT_NO.Tag means the invoice is already stored. The collection amount, its
+                ' type and the new collection id are then written onto that type 10 invoice.
+                If Val(FAT_NO.Tag) <> 0 Then
+                    sql = ""
+                    sql = "Update tbl_mfatmas"
+                    sql = sql & " SET "
+                    sql = sql & " a_tahsilat = " & Val(TextBox10.Text) & " , "
+                    sql = sql & " a_tahtur   = '" & Replace(ComboBox3.Text, "'", "''") & "' , "
+                    sql = sql & " a_tahid    = " & tahsilat_id & "  "
+                    sql = sql & " WHERE (a_tur = 10) AND (a_id = " & Val(FAT_NO.Tag) & " )"
+                    SQL_KOS(sql, False)
+                End If
 
 
-            If LNG = "E" Then
-                MsgBox("Stored Collection", 0, "Bilgi")
-            Else
-                MsgBox("Tahsilat Kaydı Oluşturuldu", 0, "Bilgi")
+                If LNG = "E" Then
+                    MsgBox("Stored Collection", 0, "Bilgi")
+                Else
+                    MsgBox("Tahsilat Kaydı Oluşturuldu", 0, "Bilgi")
+                End If
             End If
         End If
 
