@@ -46,7 +46,7 @@ Partial Public Class Fatura
         If YAZPORT = "DOSYA" Then
             Dim sw As New System.IO.StreamWriter("out.txt", False)
 
-            sw.WriteLine(Chr(YAZDARALT))
+            If YAZDARALT <> 0 Then sw.WriteLine(Chr(YAZDARALT))
 
             ' Over 100 means "print only as far as the last row used". S_Sat can shorten it
             ' further. Both change YAZSATIR for later calls too.
