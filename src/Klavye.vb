@@ -234,25 +234,27 @@ Public Class Klavye
                     End Select
                 End If
 
-                secimstart = TXBOX.SelectionStart
-                secimlength = TXBOX.SelectionLength
+                If Tus <> "" Then
+                    secimstart = TXBOX.SelectionStart
+                    secimlength = TXBOX.SelectionLength
 
-                ' A selection is replaced by the key. "abcd" with "bc" selected and "x" pressed
-                ' gives "axd".
-                If secimlength > 0 Then
-                    T1 = Mid(TXBOX.Text, 1, secimstart)
-                    T2 = TXBOX.SelectedText
-                    Tusx = Mid(TXBOX.Text, secimstart + secimlength + 1, Len(TXBOX.Text))
-                    T2 = Tus
-                    TXBOX.Text = T1 + T2 + Tusx
-                    TXBOX.SelectionStart = secimstart + 1
-                Else
-                    T1 = Mid(TXBOX.Text, 1, secimstart)
-                    T2 = TXBOX.SelectedText
-                    Tusx = Mid(TXBOX.Text, secimstart + 1, Len(TXBOX.Text))
-                    T2 = Tus
-                    TXBOX.Text = T1 + T2 + Tusx
-                    TXBOX.SelectionStart = secimstart + 1
+                    ' A selection is replaced by the key. "abcd" with "bc" selected and "x" pressed
+                    ' gives "axd".
+                    If secimlength > 0 Then
+                        T1 = Mid(TXBOX.Text, 1, secimstart)
+                        T2 = TXBOX.SelectedText
+                        Tusx = Mid(TXBOX.Text, secimstart + secimlength + 1, Len(TXBOX.Text))
+                        T2 = Tus
+                        TXBOX.Text = T1 + T2 + Tusx
+                        TXBOX.SelectionStart = secimstart + 1
+                    Else
+                        T1 = Mid(TXBOX.Text, 1, secimstart)
+                        T2 = TXBOX.SelectedText
+                        Tusx = Mid(TXBOX.Text, secimstart + 1, Len(TXBOX.Text))
+                        T2 = Tus
+                        TXBOX.Text = T1 + T2 + Tusx
+                        TXBOX.SelectionStart = secimstart + 1
+                    End If
                 End If
 
             Catch ex As Exception
@@ -280,11 +282,14 @@ Public Class Klavye
 
     End Sub
 
+    Private tuslarBagli As Boolean = False
+
     ''' <summary>
-    ''' Wires every key to Bas. If the handle is created again, each key gets a second handler, and
-    ''' Bas runs twice per press.
+    ''' Wires every key to Bas. If the handle is created again, the keys are not wired a second time.
     ''' </summary>
     Private Sub Klavye_HandleCreated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.HandleCreated
+        If tuslarBagli Then Exit Sub
+        tuslarBagli = True
 
         AddHandler B_Q.Click, AddressOf Bas
         AddHandler B_W.Click, AddressOf Bas
