@@ -92,69 +92,71 @@ Module Module1
                 ' the loop simply tries again until timeout.
                 Try
                     If File.Exists(FL_YOL + "sonuc.txt") = True Then
-                        Dim oku As New StreamReader(FL_YOL + "sonuc.txt")
-                        While (1)
-                            S1 = oku.ReadLine
-                            ' Reading stops at the first empty line or at end of file, because
-                            ' a Nothing from ReadLine compares equal to "". An empty line
-                            ' inside the reply therefore ends the table.
-                            If S1 = "" Then Exit While
-                            SAY = SAY + 1
-                            If SAY = 1 Then
-                                ' The first reply line must equal the key sent with this
-                                ' command. A reply left over from an earlier request fails
-                                ' this check.
-                                If S1 <> KomK Then
-                                    Cursor.Current = Cursors.Default()
-                                    MsgBox("Senkron Hatası : " & S1 & " <> " & KomK)
-                                    SQL_Tablo_TXT = New DataTable
-                                    oku.Close()
-                                    Try
-                                        File.Delete(FL_YOL + "tmpkomut.txt")
-                                    Catch ex As Exception
-                                    End Try
-                                    Try
-                                        File.Delete(FL_YOL + "komut.txt")
-                                    Catch ex As Exception
-                                    End Try
-                                    Try
-                                        File.Delete(FL_YOL + "sonuc.txt")
-                                    Catch ex As Exception
-                                    End Try
-                                    GoTo CIK
+                        SAY = 0 : S2 = "" : TAB = New DataTable(TN)
+                        Using oku As New StreamReader(FL_YOL + "sonuc.txt")
+                            While (1)
+                                S1 = oku.ReadLine
+                                ' Reading stops at the first empty line or at end of file, because
+                                ' a Nothing from ReadLine compares equal to "". An empty line
+                                ' inside the reply therefore ends the table.
+                                If S1 = "" Then Exit While
+                                SAY = SAY + 1
+                                If SAY = 1 Then
+                                    ' The first reply line must equal the key sent with this
+                                    ' command. A reply left over from an earlier request fails
+                                    ' this check.
+                                    If S1 <> KomK Then
+                                        Cursor.Current = Cursors.Default()
+                                        MsgBox("Senkron Hatası : " & S1 & " <> " & KomK)
+                                        SQL_Tablo_TXT = New DataTable
+                                        oku.Close()
+                                        Try
+                                            File.Delete(FL_YOL + "tmpkomut.txt")
+                                        Catch ex As Exception
+                                        End Try
+                                        Try
+                                            File.Delete(FL_YOL + "komut.txt")
+                                        Catch ex As Exception
+                                        End Try
+                                        Try
+                                            File.Delete(FL_YOL + "sonuc.txt")
+                                        Catch ex As Exception
+                                        End Try
+                                        GoTo CIK
+                                    End If
                                 End If
-                            End If
-                            If SAY = 2 Then
-                                ' A column is added only when a tab follows its name, so every
-                                ' header field must end with a tab.
-                                For i = 1 To Len(S1)
-                                    If Mid(S1, i, 1) <> Chr(9) Then
-                                        S2 = S2 + Mid(S1, i, 1)
-                                    Else
-                                        ' Column names are trimmed, and DataTable rejects a
-                                        ' repeated name, so header names must be distinct.
-                                        TAB.Columns.Add(Trim(S2))
-                                        S2 = ""
-                                    End If
-                                Next
-                            End If
-                            If SAY > 2 Then
-                                SUT = 0
-                                TAB.Rows.Add()
-                                ' Fields fill columns by position. Each value must end with a
-                                ' tab to be stored.
-                                For i = 1 To Len(S1)
-                                    If Mid(S1, i, 1) <> Chr(9) Then
-                                        S2 = S2 + Mid(S1, i, 1)
-                                    Else
-                                        TAB.Rows(TAB.Rows.Count - 1).Item(SUT) = Trim(S2)
-                                        SUT = SUT + 1
-                                        S2 = ""
-                                    End If
-                                Next
-                            End If
-                        End While
-                        oku.Close()
+                                If SAY = 2 Then
+                                    ' A column is added only when a tab follows its name, so every
+                                    ' header field must end with a tab.
+                                    For i = 1 To Len(S1)
+                                        If Mid(S1, i, 1) <> Chr(9) Then
+                                            S2 = S2 + Mid(S1, i, 1)
+                                        Else
+                                            ' Column names are trimmed, and DataTable rejects a
+                                            ' repeated name, so header names must be distinct.
+                                            TAB.Columns.Add(Trim(S2))
+                                            S2 = ""
+                                        End If
+                                    Next
+                                End If
+                                If SAY > 2 Then
+                                    SUT = 0
+                                    TAB.Rows.Add()
+                                    ' Fields fill columns by position. Each value must end with a
+                                    ' tab to be stored.
+                                    For i = 1 To Len(S1)
+                                        If Mid(S1, i, 1) <> Chr(9) Then
+                                            S2 = S2 + Mid(S1, i, 1)
+                                        Else
+                                            TAB.Rows(TAB.Rows.Count - 1).Item(SUT) = Trim(S2)
+                                            SUT = SUT + 1
+                                            S2 = ""
+                                        End If
+                                    Next
+                                End If
+                            End While
+                            oku.Close()
+                        End Using
                         ' The reply is deleted after reading so the next request cannot pick
                         ' it up.
                         Try
@@ -213,6 +215,18 @@ CIK:
                 If DateDiff(DateInterval.Second, BAS, BIT) > TOCOM Then
                     Cursor.Current = Cursors.Default()
                     MsgBox("Zaman Aşımı : " & DateDiff(DateInterval.Second, BAS, BIT))
+                    Try
+                        File.Delete(FL_YOL + "tmpkomut.txt")
+                    Catch ex As Exception
+                    End Try
+                    Try
+                        File.Delete(FL_YOL + "komut.txt")
+                    Catch ex As Exception
+                    End Try
+                    Try
+                        File.Delete(FL_YOL + "sonuc.txt")
+                    Catch ex As Exception
+                    End Try
                     statu = "Zaman Aşımı"
                     GoTo CIK
                 End If
@@ -487,9 +501,10 @@ CIK:
     ''' Connection and null errors are ignored.
     ''' </summary>
     Sub Connect(ByVal server As String, ByVal message As String)
+        Dim client As System.Net.Sockets.TcpClient = Nothing
         Try
             Dim port As Int32 = 13000
-            Dim client As New System.Net.Sockets.TcpClient(server, port)
+            client = New System.Net.Sockets.TcpClient(server, port)
             ' ASCII encoding sends any non-ASCII character, Turkish letters included, as "?".
             Dim data As [Byte]() = System.Text.Encoding.ASCII.GetBytes(message)
             Dim stream As System.Net.Sockets.NetworkStream = client.GetStream()
@@ -502,6 +517,9 @@ CIK:
             client.Close()
         Catch e As ArgumentNullException
         Catch e As SocketException
+        Catch e As IOException
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
     End Sub
 
@@ -526,6 +544,8 @@ CIK:
                 bytes = akis.Read(gelen, 0, gelen.Length)
             Catch ex As Exception
                 MsgBox(ex.Message)
+                akis.Close()
+                baglanti.Close()
                 Return False
             End Try
             responseData = System.Text.Encoding.ASCII.GetString(gelen, 0, bytes)
@@ -567,11 +587,12 @@ CIK:
             ind = -1
             For adet = 1 To 64
                 ' Slices start at offsets 0, 1001, 2001 … 63001, and the last one ends at
-                ' index 64000, the top of the 64001-byte buffer. The loop always makes 64
-                ' reads and always decodes 1000 bytes per slice, so at most 64000 bytes of
-                ' reply are kept.
+                ' index 64000, the top of the 64001-byte buffer. The loop makes at most 64
+                ' reads, stops when the server closes the connection, and decodes only the
+                ' bytes each read returns, so at most 64000 bytes of reply are kept.
                 bytes = akis.Read(gelen, ind + 1, 1000)
-                responseData = System.Text.Encoding.ASCII.GetString(gelen, ind + 1, 1000)
+                If bytes <= 0 Then Exit For
+                responseData = System.Text.Encoding.ASCII.GetString(gelen, ind + 1, bytes)
                 tmpS = tmpS + responseData
                 If ind < 0 Then ind = 0
                 ind = ind + 1000
@@ -624,7 +645,8 @@ ATLA:
             ind = -1
             For adet = 1 To 64
                 bytes = akis.Read(gelen, ind + 1, 1000)
-                responseData = System.Text.Encoding.ASCII.GetString(gelen, ind + 1, 1000)
+                If bytes <= 0 Then Exit For
+                responseData = System.Text.Encoding.ASCII.GetString(gelen, ind + 1, bytes)
                 tmpS = tmpS + responseData
                 If ind < 0 Then ind = 0
                 ind = ind + 1000
