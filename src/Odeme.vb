@@ -1025,11 +1025,13 @@ Public Class Odeme
         Dim SAY As Integer = 0
         Dim CEVAP As String = ""
         Dim RECV(512) As Byte
+        Dim server As System.Net.Sockets.TcpClient = Nothing
+        Dim NS As System.Net.Sockets.NetworkStream = Nothing
         Try
             ' TCP IP ROUTER
             LSTREAM = Val(PORT)
-            Dim server = New System.Net.Sockets.TcpClient(TCPIP, LSTREAM)
-            Dim NS As System.Net.Sockets.NetworkStream = server.GetStream()
+            server = New System.Net.Sockets.TcpClient(TCPIP, LSTREAM)
+            NS = server.GetStream()
             For SIRA = 1 To DIZI
                 sql = ""
                 sql = KDF(SIRA)
@@ -1062,6 +1064,8 @@ Public Class Odeme
             server.Close()
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            If NS IsNot Nothing Then NS.Close()
+            If server IsNot Nothing Then server.Close()
             MsgBox(ex.Message.ToString, MsgBoxStyle.OkOnly)
             Exit Sub
         End Try
