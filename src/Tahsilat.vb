@@ -1173,10 +1173,11 @@ Public Class Tahsilat
         DENEMESAYISI = 0
         STEXT = ""
         ReDim BYTE_RESULT(512)
+        Dim Connection As System.Net.Sockets.TcpClient = Nothing
         Try
             Dim Port As Integer
             Port = Val(INT_PORT)
-            Dim Connection As New System.Net.Sockets.TcpClient(INT_ADRES, Port)
+            Connection = New System.Net.Sockets.TcpClient(INT_ADRES, Port)
             Dim stream As System.Net.Sockets.NetworkStream = Connection.GetStream()
             For TID = 1 To SBILGI
                 SQLTEXT = ""
@@ -1218,6 +1219,7 @@ Tekrar:
             '-------------------------------------------------------------------
         Catch ex As Exception
             Cursor.Current = System.Windows.Forms.Cursors.Default
+            If Connection IsNot Nothing Then Connection.Close()
             MsgBox(ex.Message.ToString)
             Exit Sub
         End Try
