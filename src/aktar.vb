@@ -39,6 +39,7 @@ Public Class aktar
         Dim Adet As Long = 0
         Dim CN As SqlCeConnection
         Dim Tur As String = ""
+        Dim Hata As Boolean = False
         sSatir = ""
         itm = ""
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -107,6 +108,7 @@ Public Class aktar
                         ' whose insert failed. The final total is lines read, not rows stored.
                         Adet = Adet + 1
                         Button1.Text = "Alınan Kart (" & Tur & ") :" & CStr(Adet)
+                        Array.Clear(v, 0, v.Length)
                         Select Case Tur
                             Case "T"
                                 Try
@@ -398,6 +400,7 @@ Public Class aktar
         Catch ex As Exception
             ' Any exception that escapes the per-case handlers ends the read here. Rows already
             ' inserted stay.
+            Hata = True
             MsgBox(ex.Message)
         End Try
         CN.Close()
@@ -409,9 +412,9 @@ Public Class aktar
         Else
             MsgBox("Toplam : " & CStr(Adet) & " adet kayıt alındı", , "Veri Oku")
         End If
-        ' The file is deleted after the message whether or not the read reached its end, so
-        ' another import needs a new file.
-        System.IO.File.Delete("\e-yaz\kart.dat")
+        ' The file is deleted after the message only when the read reached its end, so another
+        ' import after a complete read needs a new file.
+        If Not Hata Then System.IO.File.Delete("\e-yaz\kart.dat")
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
@@ -982,10 +985,11 @@ Public Class aktar
         Dim Bytes(512) As Byte
         Dim Tabl As New DataTable(TBL_ADI)
         Dim xSTR As String = ""
+        Dim TcpClient1 As System.Net.Sockets.TcpClient = Nothing
 
         Try
             Dim port1 As Integer = Val(sport)
-            Dim TcpClient1 As New System.Net.Sockets.TcpClient(server, port1)
+            TcpClient1 = New System.Net.Sockets.TcpClient(server, port1)
             Dim NetworkStream1 As System.Net.Sockets.NetworkStream = TcpClient1.GetStream()
             ' ASCII encoding turns every non-ASCII character into '?', both in the query and in
             ' the values read back.
@@ -1054,6 +1058,8 @@ Public Class aktar
             ' Both handled exceptions fall through to return the table as filled so far. That
             ' table may be empty and have no columns.
             MsgBox(e.Message.ToString())
+        Finally
+            If TcpClient1 IsNot Nothing Then TcpClient1.Close()
         End Try
         Return Tabl
     End Function
@@ -1103,6 +1109,7 @@ Public Class aktar
                     TcpClient1.Close()
                     Return True
                 End If
+                Exit Do
             Loop
             NetworkStream1.Close()
             TcpClient1.Close()
@@ -1175,6 +1182,12 @@ Public Class aktar
                         End If
                         Exit Do
                     End If
+                    If lk >= LN Then
+                        NetworkStream1.Close()
+                        TcpClient1.Close()
+                        Return False
+                    End If
+                    Exit Do
                 Loop
             Loop While Counte > 0
             NetworkStream1.Close()
