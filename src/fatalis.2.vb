@@ -25,7 +25,7 @@ Partial Public Class fatalis
             Me.SerialPort1.Handshake = IO.Ports.Handshake.None
             Me.SerialPort1.Parity = IO.Ports.Parity.None
             Me.SerialPort1.ParityReplace = CType(63, Byte)
-            Me.SerialPort1.PortName = "COM6"
+            If Not Me.SerialPort1.IsOpen Then Me.SerialPort1.PortName = "COM6"
             Me.SerialPort1.ReadBufferSize = 4096
             Me.SerialPort1.ReadTimeout = -1
             Me.SerialPort1.ReceivedBytesThreshold = 1
@@ -36,8 +36,8 @@ Partial Public Class fatalis
             Try
                 ' The port is closed first, ignoring errors, so Open below starts from a closed
                 ' port.
-                Me.SerialPort1.PortName = YAZPORT
                 Me.SerialPort1.Close()
+                Me.SerialPort1.PortName = YAZPORT
             Catch ex As Exception
             End Try
             Try

@@ -27,6 +27,7 @@ Namespace Global.System.IO.Ports
         Public Property StopBits As StopBits
         Public Property WriteBufferSize As Integer
         Public Property WriteTimeout As Integer
+        Public ReadOnly Property IsOpen As Boolean
 
         Public Sub New()
         End Sub
@@ -38,6 +39,7 @@ Namespace Global.System.IO.Ports
         ' A port that does not exist cannot be opened; every other name reaches the printer.
         Public Sub Open()
             If String.IsNullOrEmpty(PortName) Then Throw New IOException("The port '" & PortName & "' does not exist.")
+            _IsOpen = True
         End Sub
 
         Public Sub WriteLine(ByVal text As String)
@@ -45,6 +47,7 @@ Namespace Global.System.IO.Ports
         End Sub
 
         Public Sub Close()
+            _IsOpen = False
         End Sub
     End Class
 
