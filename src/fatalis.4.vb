@@ -151,17 +151,17 @@ Partial Public Class fatalis
                         SQL_KOS(komut)
                     End If
                 Next
-            End If
-            ' From here on, saves of this form go down the update branch with this id.
-            Label5.Tag = yenikayit
-            Button1.Enabled = False
-            ' Label6.Tag keeps the Label6 text as of this save. The update branch subtracts it
-            ' from the account.
-            Label6.Tag = Label6.Text
-            If LNG = "E" Then
-                MsgBox("Invoice Added", , "Bilgi")
-            Else
-                MsgBox("Fatura Eklendi", , "Bilgi")
+                ' From here on, saves of this form go down the update branch with this id.
+                Label5.Tag = yenikayit
+                Button1.Enabled = False
+                ' Label6.Tag keeps the Label6 text as of this save. The update branch subtracts it
+                ' from the account.
+                Label6.Tag = Label6.Text
+                If LNG = "E" Then
+                    MsgBox("Invoice Added", , "Bilgi")
+                Else
+                    MsgBox("Fatura Eklendi", , "Bilgi")
+                End If
             End If
         Else ''********************************************************************************** GUNCELLE ***********************************
             yenikayit = Val(Label5.Tag)
@@ -274,6 +274,8 @@ Partial Public Class fatalis
                         SQL_KOS(komut)
                     End If
                 Next
+            Else
+                Exit Sub
             End If
             Button1.Enabled = False
             Label6.Tag = Label6.Text
