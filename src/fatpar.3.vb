@@ -43,6 +43,10 @@ Partial Public Class fatpar
                     mysrivideri.WriteLine(stryazi)
                 Catch mysrivid As Exception
                     MsgBox("Port Yazdir : " & mysrivid.Message)
+                    Try
+                        mysrivideri.Close()
+                    Catch
+                    End Try
                     Exit Sub
                 End Try
             Next SAT_EYAZ
@@ -59,6 +63,10 @@ Partial Public Class fatpar
             SerialPort1.Handshake = System.IO.Ports.Handshake.None
             SerialPort1.Parity = System.IO.Ports.Parity.None
             SerialPort1.ParityReplace = 63
+            Try
+                If SerialPort1.IsOpen Then SerialPort1.Close()
+            Catch ex4 As Exception
+            End Try
             ' This port name is replaced by YAZPORT before the port opens.
             SerialPort1.PortName = "COM6"
             SerialPort1.ReadBufferSize = 4096
@@ -92,6 +100,10 @@ Partial Public Class fatpar
                     SerialPort1.WriteLine((Chr(YAZDARALT)))
                 Catch myserividdarlt As Exception
                     MsgBox("Port Daralt : " & myserividdarlt.Message)
+                    Try
+                        SerialPort1.Close()
+                    Catch
+                    End Try
                     Exit Sub
                 End Try
             End If
@@ -112,6 +124,10 @@ Partial Public Class fatpar
                     System.Threading.Thread.Sleep(YAZBEKLE)
                 Catch myserivid As Exception
                     MsgBox("Port Yazdir : " & myserivid.Message)
+                    Try
+                        SerialPort1.Close()
+                    Catch
+                    End Try
                     Exit Sub
                 End Try
             Next SAT_EYAZ
@@ -127,8 +143,9 @@ Partial Public Class fatpar
 
             mysrivideri1 = New System.IO.StreamWriter("out.txt", False)
             If YAZDARALT <> 0 Then mysrivideri1.WriteLine(Chr(YAZDARALT))
-            ' This branch ignores S_Sat and always writes YAZSATIR lines.
+            ' S_Sat above 0 caps the lines written here as well.
             If YAZSATIR > 100 Then YAZSATIR = SONSATIR
+            If S_Sat > 0 And S_Sat < YAZSATIR Then YAZSATIR = S_Sat
             For SAT_EYAZ = 1 To YAZSATIR
                 stryazi = " "
                 For SUT_EYAZ = 1 To YAZSUTUN
