@@ -446,7 +446,6 @@ Partial Public Class fatpar
                 DGS.Select(kalem.Rows.Count - 1)
                 ' Column 6 is a_mik in the kalem column order, so the quantity cell of the new
                 ' line gets focus.
-                DGS.CurrentCell = DGS(kalem.Rows.Count - 1, 6)
                 Dim GC As New DataGridCell(kalem.Rows.Count - 1, 6)
                 DGS.CurrentCell = GC
             Catch ex As Exception
@@ -474,7 +473,6 @@ Partial Public Class fatpar
             kalem.Rows(SORA)("a_tutar") = kurus(ARATOP, NOKTA)
             Try
                 DGS.Select(SORA)
-                DGS.CurrentCell = DGS(SORA, 6)
                 Dim GC As New DataGridCell(SORA, 6)
                 DGS.CurrentCell = GC
             Catch ex As Exception
