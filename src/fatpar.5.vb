@@ -86,7 +86,7 @@ Partial Public Class fatpar
                 If RISK <> 0 Then
                     RISKLIM = NULD(risklimit, 0, "a_risklim")
                     BAKIYE = NULD(risklimit, 0, "a_bakiye")
-                    If BAKIYE > 0 Then
+                    If BAKIYE >= 0 Then
                         ' RISKT stays 0, so the comparison is against the limit itself, e.g.
                         ' balance 900 + invoice 150 = 1050 >= limit 1000 triggers the warning.
                         If BAKIYE + PTOP >= RISKLIM - RISKT Then
@@ -235,6 +235,8 @@ Partial Public Class fatpar
                             SQL_KOS(SQLS)
                         End If
                     Next
+                Else
+                    Exit Sub
                 End If
 
 
@@ -369,7 +371,8 @@ Partial Public Class fatpar
                             SQL_KOS(SQLS)
                         End If
                     Next B
-
+                Else
+                    Exit Sub
                 End If
                 Button1.Enabled = False
                 Label6.Tag = Label6.Text
