@@ -191,23 +191,23 @@ Partial Public Class fatpar
                 sorgu += " SET a_bbakiye = " & T_BOR & ", a_abakiye = " & T_ALA & ", a_bakiye = " & T_BAK & ""
                 sorgu += " WHERE(a_id = " & Val(TextBox1.Tag) & ")"
                 SQL_KOS(sorgu, False)
-            End If
-            If Val(Label5.Tag) <> 0 Then
-                sorgu = ""
-                sorgu = "Update tbl_mfatmas"
-                sorgu += " SET "
-                sorgu += " a_tahsilat = " & Val(TextBox10.Text) & " , "
-                sorgu += " a_tahtur   = '" & Replace(ComboBox3.Text, "'", "''") & "' , "
-                ' Storing the payment ID on the invoice makes the next opening of the panel load
-                ' this payment in "Düzelt" mode.
-                sorgu += " a_tahid    = " & YENI_ID & "  "
-                sorgu += " WHERE (a_tur = 11) AND (a_id = " & Val(Label5.Tag) & " )"
-                SQL_KOS(sorgu, False)
-            End If
-            If LNG = "E" Then
-                MsgBox("Stored Collection", vbOKOnly, "Bilgi")
-            Else
-                MsgBox("Tahsilat Kaydı Oluşturuldu", vbOKOnly, "Bilgi")
+                If Val(Label5.Tag) <> 0 Then
+                    sorgu = ""
+                    sorgu = "Update tbl_mfatmas"
+                    sorgu += " SET "
+                    sorgu += " a_tahsilat = " & Val(TextBox10.Text) & " , "
+                    sorgu += " a_tahtur   = '" & Replace(ComboBox3.Text, "'", "''") & "' , "
+                    ' Storing the payment ID on the invoice makes the next opening of the panel load
+                    ' this payment in "Düzelt" mode.
+                    sorgu += " a_tahid    = " & YENI_ID & "  "
+                    sorgu += " WHERE (a_tur = 11) AND (a_id = " & Val(Label5.Tag) & " )"
+                    SQL_KOS(sorgu, False)
+                End If
+                If LNG = "E" Then
+                    MsgBox("Stored Collection", vbOKOnly, "Bilgi")
+                Else
+                    MsgBox("Tahsilat Kaydı Oluşturuldu", vbOKOnly, "Bilgi")
+                End If
             End If
         End If
         If Button20.Text = "Düzelt" Then
