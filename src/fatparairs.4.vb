@@ -105,6 +105,8 @@ Partial Public Class fatparairs
                     If SQL_KOS(sorgu) = True Then
                     End If
                 Next
+            Else
+                Exit Sub
             End If
             ' Storing the id makes the next save take the update branch.
             Label5.Tag = ID1
@@ -160,6 +162,8 @@ Partial Public Class fatparairs
                     If SQL_KOS(sorgu) = True Then
                     End If
                 Next
+            Else
+                Exit Sub
             End If
             Button1.Enabled = False
             Label6.Tag = Label6.Text
