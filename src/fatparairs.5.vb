@@ -84,8 +84,10 @@ Partial Public Class fatparairs
         Catch ex As Exception
 
 
+            MsgBox(ex.Message.ToString)
+            Exit Sub
         End Try
-        ' Also reached when saving failed, so a failed edit closes the panel without a message.
+        ' Only reached when saving succeeded, so a failed edit keeps the panel open.
         Panel5.Visible = False
     End Sub
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
@@ -253,8 +255,8 @@ Partial Public Class fatparairs
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-        Dim socket As System.Net.Sockets.TcpClient
-        Dim stream As System.Net.Sockets.NetworkStream
+        Dim socket As System.Net.Sockets.TcpClient = Nothing
+        Dim stream As System.Net.Sockets.NetworkStream = Nothing
         Dim SendBytes As [Byte]()
         Dim reverse As Integer
 
@@ -312,6 +314,8 @@ cik:
 
         Catch Ex As Exception
             System.Windows.Forms.Cursor.Current = Cursors.Default()
+            If Not stream Is Nothing Then stream.Close()
+            If Not socket Is Nothing Then socket.Close()
             MsgBox(Ex.Message.ToString)
             Exit Sub
         End Try
