@@ -129,6 +129,8 @@ Partial Public Class fatparirs
                     If SQL_KOS(MSQL) = True Then
                     End If
                 Next
+            Else
+                Exit Sub
             End If
 
 
@@ -193,6 +195,8 @@ Partial Public Class fatparirs
                     If SQL_KOS(MSQL) = True Then
                     End If
                 Next
+            Else
+                Exit Sub
             End If
             Button1.Enabled = False
 
