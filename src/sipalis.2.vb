@@ -38,8 +38,8 @@ Partial Public Class sipalis
                     ' COM6 above is only a starting value; the port named in the template's <P>
                     ' section replaces it. Closing first releases the port if it is still open,
                     ' and any error here is ignored because Open below reports it.
-                    SerialPort1.PortName = YAZPORT
                     SerialPort1.Close()
+                    SerialPort1.PortName = YAZPORT
                 Catch ex As Exception
                 End Try
                 Try
@@ -59,7 +59,7 @@ Partial Public Class sipalis
                         Exit Sub
                     End Try
                 End If
-                ' Above 100 rows only the rows up to SONSATIR, the last row Yerlestir wrote, are
+                ' Above 100 rows only the rows up to SONSATIR, the deepest row Yerlestir wrote, are
                 ' printed, so a long page does not feed blank lines.
                 If YAZSATIR > 100 Then YAZSATIR = SONSATIR
                 For sira = 1 To YAZSATIR
@@ -77,6 +77,7 @@ Partial Public Class sipalis
                         System.Threading.Thread.Sleep(YAZBEKLE)
                     Catch ex As Exception
                         MsgBox("Port Yazdir : " & ex.Message)
+                        SerialPort1.Close()
                         Exit Sub
                     End Try
                 Next
@@ -182,10 +183,11 @@ Partial Public Class sipalis
         '       ✓ Sayfaya yerleştir
         yung = yung + Sira
         ' ...........................
-        If yung > EBSATIR Then EBSATIR = yung : SONSATIR = EBSATIR
+        If yung > EBSATIR Then EBSATIR = yung
         ' A negative row counts down from the deepest row written so far: -2 with EBSATIR 12 lands
         ' on row 14. This lets footer lines follow a variable number of detail lines.
-        If yung < 0 Then yung = EBSATIR + (yung * -1) : SONSATIR = yung
+        If yung < 0 Then yung = EBSATIR + (yung * -1)
+        If yung > SONSATIR Then SONSATIR = yung
         '...........................
         Try
             ' Writes exactly sat characters from the column onward. If a position falls outside
@@ -358,6 +360,7 @@ Partial Public Class sipalis
             End Using
         Catch ex As Exception
             MsgBox("Evrak Tasarımı Okunamadı : " & dosya)
+            Exit Sub
         End Try
         '   -----------------------------------------------------------------------
         If YAZSATIR < 0 Or YAZSATIR > 1024 Then YAZSATIR = 1024
