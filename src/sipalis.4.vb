@@ -341,6 +341,8 @@ Partial Public Class sipalis
 
                     End If
                 Next
+            Else
+                Exit Sub
             End If
 
             ' Storing the new id makes the next save take the update branch instead of inserting
@@ -410,6 +412,8 @@ Partial Public Class sipalis
 
                     End If
                 Next
+            Else
+                Exit Sub
             End If
 
             Button1.Enabled = False
