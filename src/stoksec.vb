@@ -110,14 +110,14 @@ Public Class stoksec
         Select Case Me.Tag
             Case "0" ' Stok Adı
                 Try
-                    NESNE.Text = DG0.Item(DG0.CurrentCell.RowNumber, 2)
+                    NESNE.Text = Convert.ToString(DG0.Item(DG0.CurrentCell.RowNumber, 2))
                 Catch ex As Exception
 
                 End Try
             Case "2"
 
                 Try
-                    NESNE2.Text = DG0.Item(DG0.CurrentCell.RowNumber, 2)
+                    NESNE2.Text = Convert.ToString(DG0.Item(DG0.CurrentCell.RowNumber, 2))
                 Catch ex As Exception
 
                 End Try
@@ -125,12 +125,12 @@ Public Class stoksec
             ' NESNE3.Tag.
             Case Else
                 Try
-                    NESNE.Text = DG0.Item(DG0.CurrentCell.RowNumber, 5)
+                    NESNE.Text = Convert.ToString(DG0.Item(DG0.CurrentCell.RowNumber, 5))
                 Catch ex As Exception
 
                 End Try
                 Try
-                    NESNE2.Text = DG0.Item(DG0.CurrentCell.RowNumber, 2)
+                    NESNE2.Text = Convert.ToString(DG0.Item(DG0.CurrentCell.RowNumber, 2))
                     NESNE3.Tag = DG0.Item(DG0.CurrentCell.RowNumber, 6)
                 Catch ex As Exception
 
