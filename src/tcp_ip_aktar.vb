@@ -18,9 +18,10 @@ Public Class tcp_ip_aktar
 
         Dim data(512) As [Byte]
 
+        Dim client As TcpClient = Nothing
         Try
             port = Val(TextBox2.Text)
-            Dim client As TcpClient = New TcpClient(server, port)
+            client = New TcpClient(server, port)
 
             Dim stream As NetworkStream = client.GetStream()
 
@@ -59,6 +60,7 @@ Public Class tcp_ip_aktar
                 Try
                     bytesRead = stream.Read(data, 0, 512)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                     stream.Close()
                     client.Close()
                     GoTo Cikis
@@ -76,6 +78,8 @@ Cikis:
         Catch e As ArgumentNullException
         Catch e As SocketException
             MsgBox(e.Message.ToString)
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
 
     End Function
@@ -95,9 +99,10 @@ Cikis:
 
         Dim data(512) As [Byte]
 
+        Dim client As TcpClient = Nothing
         Try
             port = Val(TextBox2.Text)
-            Dim client As TcpClient = New TcpClient(server, port)
+            client = New TcpClient(server, port)
 
             Dim stream As NetworkStream = client.GetStream()
 
@@ -136,6 +141,7 @@ Cikis:
                 Try
                     bytesRead = stream.Read(data, 0, 512)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                     stream.Close()
                     client.Close()
                     GoTo Cikis
@@ -153,6 +159,8 @@ Cikis:
         Catch e As ArgumentNullException
         Catch e As SocketException
             MsgBox(e.Message.ToString)
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
 
     End Function
@@ -173,9 +181,10 @@ Cikis:
         Dim data(512) As [Byte]
         Dim kay2 As Integer = 0
 
+        Dim client As TcpClient = Nothing
         Try
             port = Val(TextBox2.Text)
-            Dim client As TcpClient = New TcpClient(server, port)
+            client = New TcpClient(server, port)
 
             Dim stream As NetworkStream = client.GetStream()
 
@@ -225,6 +234,8 @@ Cikis:
         Catch e As ArgumentNullException
         Catch e As SocketException
             MsgBox(e.Message.ToString)
+        Finally
+            If client IsNot Nothing Then client.Close()
         End Try
 
     End Function
