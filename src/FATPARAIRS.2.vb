@@ -57,6 +57,7 @@ Partial Public Class fatparairs
                     SerialPort1.WriteLine(Chr(YAZDARALT))
                 Catch ex As Exception
                     MsgBox("Port Daralt : " & ex.Message)
+                    SerialPort1.Close()
                     Exit Sub
                 End Try
             End If
@@ -185,7 +186,7 @@ Partial Public Class fatparairs
         ' the content ends.
         If SATIR > EBSATIR Then
             EBSATIR = SATIR
-            SONSATIR = EBSATIR
+            If EBSATIR > SONSATIR Then SONSATIR = EBSATIR
         End If
 
 
@@ -193,7 +194,7 @@ Partial Public Class fatparairs
         ' -2 lands on row 17. This lets totals follow a detail block of any length.
         If SATIR < 0 Then
             SATIR = EBSATIR + (SATIR * -1)
-            SONSATIR = SATIR
+            If SATIR > SONSATIR Then SONSATIR = SATIR
         End If
 
         Try
@@ -352,13 +353,13 @@ Partial Public Class fatparairs
                 rdr.Close()
             End Using
         Catch ex As Exception
-            ' If reading fails, sections read before the error are kept and printing still goes
-            ' ahead.
+            ' If reading fails, nothing is printed.
             If LNG = "E" Then
                 MsgBox("Evrak Tasarımı Okunamadı : " & TIM)
             Else
                 MsgBox("Document Design can not be read : " & TIM)
             End If
+            Exit Sub
 
         End Try
         '베낀 시트 다시 채우기

@@ -67,6 +67,7 @@ Partial Public Class Fatura
 
                 Catch ex As Exception
                     MsgBox("Port Yazdir : " & ex.Message)
+                    sw.Close()
                     Exit Sub
                 End Try
             Next A
@@ -97,8 +98,8 @@ Partial Public Class Fatura
             ' Closing first lets a port still open from an earlier call be reopened. Errors here
             ' are ignored on purpose.
             Try
-                SerialPort1.PortName = YAZPORT
                 SerialPort1.Close()
+                SerialPort1.PortName = YAZPORT
 
             Catch ex As Exception
             End Try
@@ -117,6 +118,7 @@ Partial Public Class Fatura
                     SerialPort1.WriteLine(Chr(YAZDARALT))
                 Catch ex As Exception
                     MsgBox("Port Daralt : " & ex.Message)
+                    SerialPort1.Close()
                     Exit Sub
                 End Try
             End If
@@ -136,6 +138,7 @@ Partial Public Class Fatura
 
                 Catch ex As Exception
                     MsgBox("Port Yazdir : " & ex.Message)
+                    SerialPort1.Close()
                     Exit Sub
                 End Try
             Next A
@@ -242,13 +245,13 @@ Partial Public Class Fatura
         ' over 100.
         If Sat > EBSATIR Then
             EBSATIR = Sat
-            SONSATIR = Sat
+            If Sat > SONSATIR Then SONSATIR = Sat
         End If
         ' A negative row counts down from EBSATIR: -2 with EBSATIR=20 writes row 22. EBSATIR
         ' itself is left unchanged.
         If Sat < 0 Then
             Sat = EBSATIR + (Sat * -1)
-            SONSATIR = Sat
+            If Sat > SONSATIR Then SONSATIR = Sat
         End If
 
         ' An index outside SAYFA stops placement at that column. Characters already written stay

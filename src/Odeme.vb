@@ -185,15 +185,15 @@ Public Class Odeme
         VS = VS + Sira
         If VS > EBSATIR Then
             EBSATIR = VS
-            SONSATIR = EBSATIR
+            If EBSATIR > SONSATIR Then SONSATIR = EBSATIR
         End If
         ' A negative row counts down from EBSATIR, so footer lines follow however many records
         ' area B printed. Example: EBSATIR 10 and row -2 give row 12. EBSATIR itself is not moved
-        ' here, so every negative line counts from the same base, and SONSATIR ends as the row of
-        ' the last such line placed, not the lowest one.
+        ' here, so every negative line counts from the same base, and SONSATIR ends as the lowest
+        ' row placed.
         If VS < 0 Then
             VS = EBSATIR + VS * -1
-            SONSATIR = VS
+            If VS > SONSATIR Then SONSATIR = VS
         End If
         ' A write past SAYFA's bounds (row 1024, column 136) jumps to the message box. The rest of
         ' that field is dropped and placement carries on with the next line.

@@ -188,7 +188,7 @@ Public Class Tahsilat
 
         If X > EBSATIR Then
             EBSATIR = X
-            SONSATIR = EBSATIR
+            If EBSATIR > SONSATIR Then SONSATIR = EBSATIR
         End If
 
         ' A negative offset counts down from the highest row used so far. With EBSATIR 12, an
@@ -196,7 +196,7 @@ Public Class Tahsilat
         ' moved, so several negative offsets are all measured from the same row.
         If X < 0 Then
             X = EBSATIR + (X * -1)
-            SONSATIR = X
+            If X > SONSATIR Then SONSATIR = X
         End If
 
         ' Writing past column 136 or row 1024 throws. The characters already placed stay, and the

@@ -172,14 +172,14 @@ Partial Public Class fatalis
         SY = SY + Sira
         If SY > EBSATIR Then
             EBSATIR = SY
-            SONSATIR = EBSATIR
+            If EBSATIR > SONSATIR Then SONSATIR = EBSATIR
         End If
         If SY < 0 Then
             ' A negative row counts down from the lowest row filled so far: with EBSATIR 14, a row
             ' of -2 lands on row 16. EBSATIR is not raised here, so every negative line measures
-            ' from the same base, and the last one processed sets SONSATIR.
+            ' from the same base, and SONSATIR keeps the lowest row placed.
             SY = EBSATIR + (SY * -1)
-            SONSATIR = SY
+            If SY > SONSATIR Then SONSATIR = SY
         End If
 
         Try
@@ -353,13 +353,13 @@ Partial Public Class fatalis
                 file.Close()
             End Using
         Catch ex As Exception
-            ' A read failure is reported, but printing continues with whatever lines were loaded
-            ' before the error.
+            ' A read failure is reported, and nothing is printed.
             If LNG = "E" Then
                 MsgBox("Evrak Tasarımı Okunamadı : " & DOSYA_ADI)
             Else
                 MsgBox("Document Design can not be read : " & DOSYA_ADI)
             End If
+            Exit Sub
         End Try
 
         ' Size is limited to 1024 rows and 136 columns; a size of zero leaves the page empty.

@@ -24,7 +24,7 @@ Partial Public Class fatpar
 
 
             mysrivideri = New System.IO.StreamWriter("out.txt", False)
-            mysrivideri.WriteLine(Chr(YAZDARALT))
+            If YAZDARALT <> 0 Then mysrivideri.WriteLine(Chr(YAZDARALT))
             ' These two lines overwrite the public YAZSATIR, so later calls keep the reduced
             ' count. For example, with YAZSATIR 60 and S_Sat 20, 20 rows print and YAZSATIR stays
             ' 20.
@@ -214,11 +214,11 @@ Partial Public Class fatpar
         S = S + Sira
         If S > EBSATIR Then
             EBSATIR = S
-            SONSATIR = EBSATIR
+            If EBSATIR > SONSATIR Then SONSATIR = EBSATIR
         End If
         If S < 0 Then
             S = EBSATIR + (S * -1)
-            SONSATIR = S
+            If S > SONSATIR Then SONSATIR = S
         End If
         Try
             For U = 0 To I - 1
@@ -309,6 +309,7 @@ Partial Public Class fatpar
             End Using
         Catch ex As Exception
             MsgBox("Evrak Tasarımı Okunamadı : " & EFADR)
+            Exit Sub
         End Try
         If YAZSATIR < 0 Or YAZSATIR > 1024 Then YAZSATIR = 1024
         If YAZSUTUN < 0 Or YAZSUTUN > 136 Then YAZSUTUN = 136

@@ -35,8 +35,8 @@ Partial Public Class fatparirs
                 ' Any error while closing is ignored so a port left open by an earlier print is
                 ' released and the Open below still runs; failures there are reported.
                 Try
-                    SerialPort1.PortName = YAZPORT
                     SerialPort1.Close()
+                    SerialPort1.PortName = YAZPORT
                 Catch ex As Exception
                 End Try
                 Try
@@ -53,6 +53,7 @@ Partial Public Class fatparirs
                         SerialPort1.WriteLine(Chr(YAZDARALT))
                     Catch ex As Exception
                         MsgBox("Port Daralt : " & ex.Message)
+                        SerialPort1.Close()
                         Exit Sub
                     End Try
                 End If
@@ -73,6 +74,7 @@ Partial Public Class fatparirs
                         System.Threading.Thread.Sleep(YAZBEKLE)
                     Catch ex As Exception
                         MsgBox("Port Yazdir : " & ex.Message)
+                        SerialPort1.Close()
                         Exit Sub
                     End Try
                 Next T1
@@ -160,13 +162,13 @@ Partial Public Class fatparirs
         S = S + Sira
         If S > EBSATIR Then
             EBSATIR = S
-            SONSATIR = EBSATIR
+            If EBSATIR > SONSATIR Then SONSATIR = EBSATIR
         End If
         ' A negative row counts down from the lowest row used so far: with EBSATIR 20, row -2
         ' lands on row 22.
         If S < 0 Then
             S = EBSATIR + (S * -1)
-            SONSATIR = S
+            If S > SONSATIR Then SONSATIR = S
         End If
         Try
             ' Each field is written one character per cell from column St onward; a cell outside
@@ -321,6 +323,7 @@ Partial Public Class fatparirs
             End Using
         Catch ex As Exception
             MsgBox("Evrak Tasarımı Okunamadı : " & EFADR)
+            Exit Sub
         End Try
         ' SAYFA must hold at least 1024 rows by 136 columns, indexed from 1, for these limits to
         ' hold.

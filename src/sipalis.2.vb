@@ -56,6 +56,7 @@ Partial Public Class sipalis
                         SerialPort1.WriteLine(Chr(YAZDARALT))
                     Catch ex As Exception
                         MsgBox("Port Daralt : " & ex.Message)
+                        SerialPort1.Close()
                         Exit Sub
                     End Try
                 End If
