@@ -38,6 +38,25 @@ Public Class AktarTestleri
     End Sub
 
     <Fact>
+    Public Sub Aktar_KartDat_KisaSatirOncekindenAlmaz_YarimKalanDosyaSilinmez()
+        YeniVeritabani()
+        Dim f As New aktar
+        f.Show()
+        Dim t As String = vbTab
+        File.WriteAllLines("/e-yaz/kart.dat", {
+            "C" & t & String.Join(t, {"7", "C007", "Gida", "Adres 1", "Adres 2", "", "0212", "", "0532", "123", "Kadikoy", "500", "100", "400", "5", "3", "1", "2", "0", "10000"}),
+            "C" & t & "8" & t & "C008" & t & "Bakkal" & t,
+            "satir sonu"})
+        Tikla(f, "Button1_Click")
+        ' A short line leaves its missing fields empty instead of the line before's.
+        Assert.Equal("8|C008|Bakkal||||0|0",
+                     Satir("SELECT a_id, a_kod, a_adi, a_fadres1, a_vd, a_vn, a_bakiye, a_risklim FROM tbl_mcari WHERE a_id = 8"))
+        ' A line without a tab stops the import, and kart.dat stays for another try.
+        Assert.True(File.Exists("/e-yaz/kart.dat"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Aktar_Disari_IslemSayimTransferDosyalari()
         YeniVeritabani()
         KartlariYaz()

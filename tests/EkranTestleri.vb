@@ -41,6 +41,30 @@ Public Class EkranTestleri
     End Sub
 
     <Fact>
+    Public Sub Ana_BosBaglantiListesiyleAcilir_IngilizcedeBaglantiAdiGorunur()
+        YeniKlasor()
+        File.WriteAllText("bag.txt", "")
+        Dim a As New Ana
+        a.Show()
+        Assert.Equal(0, a.ListBox1.Items.Count)
+        a.Dispose()
+        File.WriteAllText("bag.txt", "Depo = \My Documents\depo.sdf" & vbLf)
+        File.WriteAllText("lng.txt", "E" & vbLf)
+        a = New Ana
+        Try
+            a.Show()
+            Assert.Equal({"Depo", "Cards"}, {a.Label2.Text, a.LinkLabel1.Text})
+        Finally
+            a.Dispose()
+            ' Back to Turkish, as Ana leaves the language for the screens after it.
+            File.WriteAllText("lng.txt", "T" & vbLf)
+            a = New Ana
+            a.Show()
+            a.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Cari_YeniKartlarEklenir_BulunurVeDuzeltilir()
         YeniVeritabani()
         Dim f As New cari

@@ -41,6 +41,16 @@ Public Class FatparTestleri
     End Sub
 
     <Fact>
+    Public Sub Kaydet_SifirBakiyedeRiskLimitiAsilirsaDurur()
+        Dim f As fatpar = Hazirla()
+        SQL_KOSP("UPDATE tbl_mcari SET a_risk = 2, a_risklim = 30, a_bbakiye = 0, a_abakiye = 0, a_bakiye = 0 WHERE a_id = 7")
+        Tikla(f, "Button5_Click")
+        Assert.Equal("Müşteri Risk Limitini Aşıyor İşlem Durduruluyor ?", Mesajlar.Last())
+        Assert.Equal(0, Tablo("SELECT a_id FROM tbl_mfatmas").Rows.Count)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Yazdir_SayfaSecilenTasarimdanDolar()
         Dim f As fatpar = Hazirla()
         Tikla(f, "Button5_Click")
