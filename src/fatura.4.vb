@@ -305,9 +305,9 @@ Partial Public Class Fatura
         Dim fmas As DataTable = New DataTable
         Dim FID As Long = 0
         Try
-            ' Column 1 of DG0 is a_id. The indexes below follow the Button9 select list (3
-            ' a_tarih, 10 a_belge, 11 a_isk, 12 a_ack, 13 a_irsno, 2 a_cid, 5 a_adi), so they move
-            ' if that list changes.
+            ' Column 1 of DG0 is a_id. The indexes below follow DG0's column style set in Load (3
+            ' a_tarih, 10 a_belge, 11 a_ack, 12 a_isk, 13 a_irsno, 2 a_cid, 5 a_adi), so they move
+            ' if that style changes.
             FID = DG0.Item(DG0.CurrentCell.RowNumber, 1)
         Catch ex As Exception
             Exit Sub

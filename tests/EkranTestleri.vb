@@ -1,4 +1,5 @@
-' The screens of issue 7 (cari, Stok, tanim, hak, Scrool) and the start from Module1.Main to Ana.
+' The card, settings and about screens (cari, Stok, tanim, hak, Scrool), Ana's connection list, and
+' the start from Module1.Main to Ana.
 Imports System.Reflection
 
 Public Class EkranTestleri
