@@ -32,6 +32,19 @@ Module Module1
     Public YOL As String = "\E-YAZ\"
 
     ''' <summary>
+    ''' Removes the three exchange files, so the next call finds no pending command and no stale
+    ''' reply. A file that is missing or locked is left as it is.
+    ''' </summary>
+    Sub Komut_Dosyalarini_Sil()
+        For Each ad As String In {"tmpkomut.txt", "komut.txt", "sonuc.txt"}
+            Try
+                File.Delete(FL_YOL + ad)
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Sends SQ to the desktop through files. It writes key plus SQL to komut.txt and waits up
     ''' to TOSEL seconds for sonuc.txt. The reply holds the key, then a tab-separated header
     ''' line, then tab-separated rows. On timeout, key mismatch or error it returns an empty
@@ -74,18 +87,7 @@ Module Module1
                     MsgBox("Zaman Aşımı : " & DateDiff(DateInterval.Second, BAS, BIT))
                     ' On timeout all three exchange files are removed, so the next call finds
                     ' no pending command and no stale reply.
-                    Try
-                        File.Delete(FL_YOL + "tmpkomut.txt")
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        File.Delete(FL_YOL + "komut.txt")
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        File.Delete(FL_YOL + "sonuc.txt")
-                    Catch ex As Exception
-                    End Try
+                    Komut_Dosyalarini_Sil()
                     Return New DataTable
                 End If
                 ' Errors while sonuc.txt is still locked or half written are swallowed, and
@@ -110,18 +112,7 @@ Module Module1
                                         MsgBox("Senkron Hatası : " & S1 & " <> " & KomK)
                                         SQL_Tablo_TXT = New DataTable
                                         oku.Close()
-                                        Try
-                                            File.Delete(FL_YOL + "tmpkomut.txt")
-                                        Catch ex As Exception
-                                        End Try
-                                        Try
-                                            File.Delete(FL_YOL + "komut.txt")
-                                        Catch ex As Exception
-                                        End Try
-                                        Try
-                                            File.Delete(FL_YOL + "sonuc.txt")
-                                        Catch ex As Exception
-                                        End Try
+                                        Komut_Dosyalarini_Sil()
                                         GoTo CIK
                                     End If
                                 End If
@@ -215,18 +206,7 @@ CIK:
                 If DateDiff(DateInterval.Second, BAS, BIT) > TOCOM Then
                     Cursor.Current = Cursors.Default()
                     MsgBox("Zaman Aşımı : " & DateDiff(DateInterval.Second, BAS, BIT))
-                    Try
-                        File.Delete(FL_YOL + "tmpkomut.txt")
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        File.Delete(FL_YOL + "komut.txt")
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        File.Delete(FL_YOL + "sonuc.txt")
-                    Catch ex As Exception
-                    End Try
+                    Komut_Dosyalarini_Sil()
                     statu = "Zaman Aşımı"
                     GoTo CIK
                 End If
@@ -307,18 +287,7 @@ CIK:
                 If DateDiff(DateInterval.Second, BAS, BIT) > TOCOM Then
                     Cursor.Current = Cursors.Default()
                     MsgBox("Zaman Aşımı : " & DateDiff(DateInterval.Second, BAS, BIT))
-                    Try
-                        File.Delete(FL_YOL + "tmpkomut.txt")
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        File.Delete(FL_YOL + "komut.txt")
-                    Catch ex As Exception
-                    End Try
-                    Try
-                        File.Delete(FL_YOL + "sonuc.txt")
-                    Catch ex As Exception
-                    End Try
+                    Komut_Dosyalarini_Sil()
                     Return False
                 End If
                 Try
@@ -338,18 +307,7 @@ CIK:
                         ' On a key mismatch all exchange files are cleared so the next call
                         ' starts clean.
                         If Mid(S2, 1, 10) <> KomK Then
-                            Try
-                                File.Delete(FL_YOL + "tmpkomut.txt")
-                            Catch ex As Exception
-                            End Try
-                            Try
-                                File.Delete(FL_YOL + "komut.txt")
-                            Catch ex As Exception
-                            End Try
-                            Try
-                                File.Delete(FL_YOL + "sonuc.txt")
-                            Catch ex As Exception
-                            End Try
+                            Komut_Dosyalarini_Sil()
                             statu = False
                             Cursor.Current = Cursors.Default()
                             GoTo CIK
