@@ -1157,20 +1157,13 @@ Public Class aktar
                 Do While Counte > 0
                     resp = System.Text.Encoding.ASCII.GetString(Bytes, 0, Counte)
                     Responses = Responses + 1
-                    ' OK, HATA and STOP all move on to the next statement until lk reaches LN.
+                    ' Every reply moves on to the next statement until lk reaches LN. The last
+                    ' reply gives the result: OK or STOP is True, anything else (HATA too) False.
                     If resp = "OK" Then
                         If lk >= LN Then
                             NetworkStream1.Close()
                             TcpClient1.Close()
                             Return True
-                        End If
-                        Exit Do
-                    End If
-                    If resp = "HATA" Then
-                        If lk >= LN Then
-                            NetworkStream1.Close()
-                            TcpClient1.Close()
-                            Return False
                         End If
                         Exit Do
                     End If
