@@ -1022,6 +1022,13 @@ ATLA:
     ''' SQL_KOS for SQL that takes values: @p0, @p1 ... stand for Degerler in order.
     ''' </summary>
     Function SQL_KOSP(ByVal SQL As String, ByVal ParamArray Degerler() As Object) As Boolean
+        Return SQL_KOSP(SQL, True, Degerler)
+    End Function
+
+    ''' <summary>
+    ''' SQL_KOSP where Rapor decides whether errors are shown, as in SQL_KOS.
+    ''' </summary>
+    Function SQL_KOSP(ByVal SQL As String, ByVal Rapor As Boolean, ByVal Degerler() As Object) As Boolean
         Dim DDC As New SqlCeConnection(B_SQL)
         Dim Sonuc As Boolean = False
         Try
@@ -1033,7 +1040,7 @@ ATLA:
             Sonuc = DDR.ExecuteNonQuery <> 0
             DDR.Dispose()
         Catch ex As Exception
-            MsgBox("SQL:" & ex.Message, 0, "Hata")
+            If Rapor Then MsgBox("SQL:" & ex.Message, 0, "Hata")
         End Try
         DDC.Close()
         DDC.Dispose()

@@ -16,6 +16,7 @@ Public Class tcp_ip_aktar
         Gelen = ""
         Giden = ""
 
+        Dim Degerler() As Object
         Dim data(512) As [Byte]
 
         Dim client As TcpClient = Nothing
@@ -36,7 +37,7 @@ Public Class tcp_ip_aktar
             Do While (bytesRead > 0)
 
 
-                Gelen = System.Text.Encoding.ASCII.GetString(data, 0, bytesRead)
+                Gelen = Gelen & System.Text.Encoding.ASCII.GetString(data, 0, bytesRead)
 
                 If Gelen = "STOP" Then
                     stream.Close()
@@ -45,16 +46,19 @@ Public Class tcp_ip_aktar
                     GoTo Cikis
                 End If
 
-                If Gelen <> "" Then
+                ' A card can come in more than one read: it is stored and answered once it is whole.
+                Degerler = Kart_Degerleri(Gelen)
+                If Degerler IsNot Nothing Then
                     Giden = ""
                     Giden = "INSERT INTO tbl_mcari"
                     Giden = Giden & " (a_id, a_kod, a_adi, a_fadres1, a_fadres2, a_fadres3, a_ftel, a_ffax, a_vn, a_vd, a_isk, a_bbakiye, a_abakiye, a_bakiye)"
-                    Giden = Giden & " " & Gelen
-                    SQL_KOS(Giden, False)
-                End If
+                    Giden = Giden & " VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13)"
+                    SQL_KOSP(Giden, False, Degerler)
+                    Gelen = ""
 
-                msg = System.Text.Encoding.ASCII.GetBytes("OK")
-                stream.Write(msg, 0, msg.Length)
+                    msg = System.Text.Encoding.ASCII.GetBytes("OK")
+                    stream.Write(msg, 0, msg.Length)
+                End If
 
 
                 Try
@@ -97,6 +101,7 @@ Cikis:
         Gelen = ""
         Giden = ""
 
+        Dim Degerler() As Object
         Dim data(512) As [Byte]
 
         Dim client As TcpClient = Nothing
@@ -117,7 +122,7 @@ Cikis:
             Do While (bytesRead > 0)
 
 
-                Gelen = System.Text.Encoding.ASCII.GetString(data, 0, bytesRead)
+                Gelen = Gelen & System.Text.Encoding.ASCII.GetString(data, 0, bytesRead)
 
                 If Gelen = "STOP" Then
                     stream.Close()
@@ -126,16 +131,19 @@ Cikis:
                     GoTo Cikis
                 End If
 
-                If Gelen <> "" Then
+                ' A card can come in more than one read: it is stored and answered once it is whole.
+                Degerler = Kart_Degerleri(Gelen)
+                If Degerler IsNot Nothing Then
                     Giden = ""
                     Giden = "INSERT INTO tbl_mstok"
                     Giden = Giden & " (a_id, a_kod, a_adi, a_birim, a_barkod, a_sisk, a_skdv, a_sfiyat, a_ofiyat1, a_ofiyat2, a_ofiyat3, a_giren, a_cikan, a_kalan)"
-                    Giden = Giden & " " & Gelen
-                    SQL_KOS(Giden, False)
-                End If
+                    Giden = Giden & " VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13)"
+                    SQL_KOSP(Giden, False, Degerler)
+                    Gelen = ""
 
-                msg = System.Text.Encoding.ASCII.GetBytes("OK")
-                stream.Write(msg, 0, msg.Length)
+                    msg = System.Text.Encoding.ASCII.GetBytes("OK")
+                    stream.Write(msg, 0, msg.Length)
+                End If
 
 
                 Try
@@ -163,6 +171,50 @@ Cikis:
             If client IsNot Nothing Then client.Close()
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' The values of one card as the office sends it, "VALUES (...)": text in quotes with its
+    ''' quotes doubled, numbers with a "." decimal, or NULL. Nothing until the closing ")" has come.
+    ''' </summary>
+    Private Function Kart_Degerleri(ByVal Gelen As String) As Object()
+        Dim Degerler As New ArrayList
+        Dim Deger As String = ""
+        Dim Tirnak As Boolean = False
+        Dim Metin As Boolean = False
+        Dim i As Integer = InStr(Gelen, "(")
+        If i = 0 Then Return Nothing
+        For i = i + 1 To Len(Gelen)
+            Dim c As String = Mid(Gelen, i, 1)
+            If Tirnak Then
+                If c <> "'" Then
+                    Deger = Deger & c
+                ElseIf Mid(Gelen, i + 1, 1) = "'" Then
+                    Deger = Deger & c
+                    i = i + 1
+                Else
+                    Tirnak = False
+                End If
+            ElseIf c = "'" Then
+                Tirnak = True
+                Metin = True
+                Deger = ""
+            ElseIf c = "," Or c = ")" Then
+                If Metin Then
+                    Degerler.Add(Deger)
+                ElseIf UCase(Trim(Deger)) = "NULL" Then
+                    Degerler.Add(DBNull.Value)
+                Else
+                    Degerler.Add(Val(Deger))
+                End If
+                If c = ")" Then Return Degerler.ToArray()
+                Deger = ""
+                Metin = False
+            ElseIf Not Metin Then
+                Deger = Deger & c
+            End If
+        Next
+        Return Nothing
     End Function
 
     Public Function Yolla(ByVal server As [String], ByVal [message] As [String]) As Boolean

@@ -74,6 +74,9 @@ Public Class MerkezTestleri
         MerkeziBaslat(YeniVeritabani())
         Tanim(18, "127.0.0.1")
         Tanim(19, CStr(Port))
+        ' A card longer than one 512-byte read comes whole.
+        Dim adres As String = StrDup(100, "A")
+        Process.Start("sqlite3", """" & Klasor & "merkez.db"" ""INSERT INTO tbl_001_cari (a_id, a_kod, a_adi, a_fadres1, a_fadres2, a_fadres3, a_ftel, a_vd) VALUES (5, 'C5', 'O''Neil Gida', '" & adres & "', '" & adres & "', '" & adres & "', '" & adres & "', '" & adres & "')""").WaitForExit()
         LNG = "E"
         Dim f As New tcp_ip_aktar
         f.Show()
@@ -86,6 +89,7 @@ Public Class MerkezTestleri
         ' The handheld reads the records as ASCII: a Turkish letter comes as "?".
         Assert.Equal({"S7", "?ay", 18.0, 12.5, 40.0}, Tablo("SELECT a_kod, a_adi, a_skdv, a_sfiyat, a_giren FROM tbl_mstok").Rows(0).ItemArray)
         Assert.Equal({"Bakkal", 2.0, 150.25}, Tablo("SELECT a_adi, a_isk, a_bakiye FROM tbl_mcari WHERE a_id = 3").Rows(0).ItemArray)
+        Assert.Equal({"O'Neil Gida", adres, adres}, Tablo("SELECT a_adi, a_fadres1, a_vd FROM tbl_mcari WHERE a_id = 5").Rows(0).ItemArray)
         Dim satirlar() As String = Split(Gelen(), vbLf)
         Assert.Equal(11, satirlar.Count(Function(s) s.StartsWith("### ")))
         Assert.Contains("#STOK ", satirlar)
