@@ -247,8 +247,8 @@ Partial Public Class fatparairs
             Next
         Next
 
-        ' Label16 must be recalculated before the query, because its value is written into the SQL
-        ' as Fat_Top and Fat_KdvsizToplam.
+        ' Label19 and Label16 must be recalculated before the query, because they are written into
+        ' the SQL as Fat_Top (with VAT) and Fat_KdvsizToplam.
         Toplam_Bul()
 
         SQL_Cumle = ""
@@ -263,7 +263,7 @@ Partial Public Class fatparairs
         SQL_Cumle = SQL_Cumle & " tbl_mcari.a_fadres3 AS Cari_Adres3, tbl_mcari.a_ftel AS Cari_Tel, tbl_mcari.a_ffax AS Cari_Fax, tbl_mcari.a_vn AS Cari_VergiNo, "
         SQL_Cumle = SQL_Cumle & " tbl_mcari.a_vd AS Cari_VergiDaire, tbl_mcari.a_bbakiye AS Cari_Borc, tbl_mcari.a_abakiye AS Cari_Alacak, tbl_mcari.a_bakiye AS Cari_Bakiye, "
         SQL_Cumle = SQL_Cumle & " tbl_mirsadet.a_brfiy * tbl_mirsadet.a_mik As Det_AraTutar, "
-        SQL_Cumle = SQL_Cumle & " " & Val(Label16.Text) & " As Fat_Top, "
+        SQL_Cumle = SQL_Cumle & " " & Val(Label19.Text) & " As Fat_Top, "
         SQL_Cumle = SQL_Cumle & " " & Val(Label16.Text) & " As Fat_KdvsizToplam, "
         ' Doubling quotes keeps SabitIrs inside the SQL string literal.
         SQL_Cumle = SQL_Cumle & " '" & Replace(SabitIrs, "'", "''") & "' As Fat_Sabitirsaliyeno, "

@@ -243,8 +243,8 @@ Partial Public Class fatalis
         icmd = icmd & " tbl_mcari.a_fadres3 AS Cari_Adres3, tbl_mcari.a_ftel AS Cari_Tel, tbl_mcari.a_ffax AS Cari_Fax, tbl_mcari.a_vn AS Cari_VergiNo, "
         icmd = icmd & " tbl_mcari.a_vd AS Cari_VergiDaire, tbl_mcari.a_bbakiye AS Cari_Borc, tbl_mcari.a_abakiye AS Cari_Alacak, tbl_mcari.a_bakiye AS Cari_Bakiye, "
         icmd = icmd & " tbl_mfatdet.a_brfiy * tbl_mfatdet.a_mik As Det_AraTutar, "
-        ' Val keeps the label text a plain number inside the SQL; both totals take the same value.
-        icmd = icmd & " " & Val(Label16.Text) & " As Fat_Top, "
+        ' Val keeps the label text a plain number inside the SQL; Fat_Top is the total with VAT.
+        icmd = icmd & " " & Val(Label19.Text) & " As Fat_Top, "
         icmd = icmd & " " & Val(Label16.Text) & " As Fat_KdvsizToplam, "
         ' Quotes are doubled so the definition text stays one SQL string literal.
         icmd = icmd & " '" & tip.Replace("'", "''") & "' As Fat_Sabitirsaliyeno, "

@@ -244,8 +244,8 @@ Partial Public Class fatpar
         SIRNO = NULA(Tanim, 0, "a_adeger") & "" & NULA(Tanim, 0, "a_sdeger")
         EBSATIR = 0
         SONSATIR = 0
-        ' Label16 must hold the totals before the query, which copies it into Fat_Top and
-        ' Fat_KdvsizToplam.
+        ' Label19 and Label16 must hold the totals before the query, which copies them into Fat_Top
+        ' (with VAT) and Fat_KdvsizToplam.
         Call Toplam_Bul()
         SQL = "SELECT tbl_mfatmas.a_tur AS Fat_Turu, tbl_mfatmas.a_id AS Fat_Id, tbl_mfatmas.a_cid AS Fat_CariId, tbl_mfatmas.a_tarih AS Fat_Tarih, "
         SQL = SQL & " tbl_mfatmas.a_irsno AS Fat_IrsNo, tbl_mfatmas.a_belge AS Fat_BelgeNo, tbl_mfatmas.a_tkdv AS Fat_KdvTutar, tbl_mfatmas.a_tisk AS Fat_IskTutar, tbl_mfatmas.a_tara AS Fat_AraTutar, "
@@ -265,7 +265,7 @@ Partial Public Class fatpar
         SQL = SQL & " tbl_mstok ON tbl_mfatdet.a_sid = tbl_mstok.a_id INNER JOIN"
         SQL = SQL & " tbl_mcari ON tbl_mfatmas.a_cid = tbl_mcari.a_id"
         SQL = SQL & " WHERE (tbl_mfatmas.a_tur = 11) AND (tbl_mfatmas.a_id = @p3)"
-        Tablo = SQL_TABLOP(SQL, "fatdok", Val(Label16.Text), Val(Label16.Text), SIRNO, Fno)
+        Tablo = SQL_TABLOP(SQL, "fatdok", Val(Label19.Text), Val(Label16.Text), SIRNO, Fno)
         If ComboBox1.Text = "Fatura" Then EFADR = "\e-yaz\fis.txt"
         If ComboBox1.Text = "Dekont" Then EFADR = "\e-yaz\dekont.txt"
         If ComboBox1.Text = "Fis1" Then EFADR = "\e-yaz\fis1.txt"

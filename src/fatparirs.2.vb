@@ -208,8 +208,8 @@ Partial Public Class fatparirs
                 SAYFA(Y3, Y2) = CType(" ", Char)
             Next Y2
         Next Y3
-        ' Totals must be in Label16 before the query, which copies that value into Fat_Top and
-        ' Fat_KdvsizToplam.
+        ' Totals must be in Label19 and Label16 before the query, which copies them into Fat_Top
+        ' (with VAT) and Fat_KdvsizToplam.
         Call Toplam_Bul()
         SQL = "" : SQL = "SELECT tbl_mirsmas.a_tur AS Fat_Turu, tbl_mirsmas.a_id AS Fat_Id, tbl_mirsmas.a_cid AS Fat_CariId, tbl_mirsmas.a_tarih AS Fat_Tarih, "
         SQL = SQL & " tbl_mirsmas.a_irsno AS Fat_IrsNo, tbl_mirsmas.a_belge AS Fat_BelgeNo, tbl_mirsmas.a_tkdv AS Fat_KdvTutar, tbl_mirsmas.a_tisk AS Fat_IskTutar, tbl_mirsmas.a_tara AS Fat_AraTutar, "
@@ -222,7 +222,7 @@ Partial Public Class fatparirs
         SQL = SQL & " tbl_mcari.a_fadres3 AS Cari_Adres3, tbl_mcari.a_ftel AS Cari_Tel, tbl_mcari.a_ffax AS Cari_Fax, tbl_mcari.a_vn AS Cari_VergiNo, "
         SQL = SQL & " tbl_mcari.a_vd AS Cari_VergiDaire, tbl_mcari.a_bbakiye AS Cari_Borc, tbl_mcari.a_abakiye AS Cari_Alacak, tbl_mcari.a_bakiye AS Cari_Bakiye, "
         SQL = SQL & " tbl_mirsdet.a_brfiy * tbl_mirsdet.a_mik As Det_AraTutar, "
-        SQL = SQL & " " & Val(Label16.Text) & " As Fat_Top, "
+        SQL = SQL & " " & Val(Label19.Text) & " As Fat_Top, "
         SQL = SQL & " " & Val(Label16.Text) & " As Fat_KdvsizToplam, "
 
         SQL = SQL & " '" & Replace(SIRNO, "'", "''") & "' As Fat_Sabitirsaliyeno, "

@@ -251,8 +251,9 @@ Partial Public Class sipalis
         SYR = SYR & " tbl_mcari.a_fadres3 AS Cari_Adres3, tbl_mcari.a_ftel AS Cari_Tel, tbl_mcari.a_ffax AS Cari_Fax, tbl_mcari.a_vn AS Cari_VergiNo, "
         SYR = SYR & " tbl_mcari.a_vd AS Cari_VergiDaire, tbl_mcari.a_bbakiye AS Cari_Borc, tbl_mcari.a_abakiye AS Cari_Alacak, tbl_mcari.a_bakiye AS Cari_Bakiye, "
         SYR = SYR & " tbl_mfatdet.a_brfiy * tbl_mfatdet.a_mik As Det_AraTutar, "
-        ' Label16 must already hold the net total, so Toplam_Bul has to run before this query.
-        SYR = SYR & " " & Val(Label16.Text) & " As Fat_Top, "
+        ' Label19 and Label16 must already hold the totals with and without VAT, so Toplam_Bul has to
+        ' run before this query.
+        SYR = SYR & " " & Val(Label19.Text) & " As Fat_Top, "
         SYR = SYR & " " & Val(Label16.Text) & " As Fat_KdvsizToplam, "
         ' Doubling single quotes keeps the setting text a valid SQL string literal.
         SYR = SYR & " '" & Replace(SEC, "'", "''") & "' As Fat_Sabitirsaliyeno, "
